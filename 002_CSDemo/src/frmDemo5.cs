@@ -1,0 +1,360 @@
+using System;
+using System.Drawing;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace CSDemo
+{
+	/// <summary>
+	/// Rows 3 and 4, columns 2 to 7 hold six months of two costs. Row 2 holds the month labels and
+	/// column 1 the series names. Three charts fed from that block sit below it.
+	/// </summary>
+	public class frmDemo5 : System.Windows.Forms.Form
+	{
+		private System.Windows.Forms.MainMenu mainMenu1;
+		private System.Windows.Forms.MenuItem mnuFile;
+		private System.Windows.Forms.MenuItem mnuQuit;
+		private System.Windows.Forms.MenuItem menuItem1;
+		private AxFlexCell.AxGrid axGrid1;
+		private System.Windows.Forms.MenuItem mnuPageSetup;
+		/// <summary>
+		/// Set when any cell in rows 1 to 4 changes. Cleared when the user leaves a cell in those
+		/// rows, so the grid and its charts are repainted once per edit.
+		/// </summary>
+		private bool mboolChanged;
+		private System.Windows.Forms.MenuItem mnuPrintPreview;
+		private System.Windows.Forms.MenuItem menuItem2;
+		private System.ComponentModel.Container components = null;
+
+
+		public frmDemo5()
+		{
+			InitializeComponent();
+		}
+
+		protected override void Dispose( bool disposing )
+		{
+			if( disposing )
+			{
+				if (components != null) 
+					components.Dispose();
+			}
+			base.Dispose( disposing );
+		}
+
+
+		private void InitializeComponent()
+		{
+			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(frmDemo5));
+			this.mainMenu1 = new System.Windows.Forms.MainMenu();
+			this.mnuFile = new System.Windows.Forms.MenuItem();
+			this.mnuPageSetup = new System.Windows.Forms.MenuItem();
+			this.mnuPrintPreview = new System.Windows.Forms.MenuItem();
+			this.menuItem1 = new System.Windows.Forms.MenuItem();
+			this.mnuQuit = new System.Windows.Forms.MenuItem();
+			this.menuItem2 = new System.Windows.Forms.MenuItem();
+			this.axGrid1 = new AxFlexCell.AxGrid();
+			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).BeginInit();
+			this.SuspendLayout();
+			// 
+			// mainMenu1
+			// 
+			this.mainMenu1.MenuItems.AddRange(new System.Windows.Forms.MenuItem[] {
+																					  this.mnuFile,
+																					  this.menuItem2});
+			// 
+			// mnuFile
+			// 
+			this.mnuFile.Index = 0;
+			this.mnuFile.MenuItems.AddRange(new System.Windows.Forms.MenuItem[] {
+																					this.mnuPageSetup,
+																					this.mnuPrintPreview,
+																					this.menuItem1,
+																					this.mnuQuit});
+			this.mnuFile.Text = "&File";
+			// 
+			// mnuPageSetup
+			// 
+			this.mnuPageSetup.Index = 0;
+			this.mnuPageSetup.Text = "Page &Setup...";
+			this.mnuPageSetup.Click += new System.EventHandler(this.mnuPageSetup_Click);
+			// 
+			// mnuPrintPreview
+			// 
+			this.mnuPrintPreview.Index = 1;
+			this.mnuPrintPreview.Text = "&Print Preview...";
+			this.mnuPrintPreview.Click += new System.EventHandler(this.mnuPrintPreview_Click);
+			// 
+			// menuItem1
+			// 
+			this.menuItem1.Index = 2;
+			this.menuItem1.Text = "-";
+			// 
+			// mnuQuit
+			// 
+			this.mnuQuit.Index = 3;
+			this.mnuQuit.Text = "E&xit";
+			this.mnuQuit.Click += new System.EventHandler(this.mnuQuit_Click);
+			// 
+			// menuItem2
+			// 
+			this.menuItem2.Index = 1;
+			this.menuItem2.Text = "";
+			// 
+			// axGrid1
+			// 
+			this.axGrid1.Enabled = true;
+			this.axGrid1.Name = "axGrid1";
+			this.axGrid1.OcxState = ((System.Windows.Forms.AxHost.State)(resources.GetObject("axGrid1.OcxState")));
+			this.axGrid1.Size = new System.Drawing.Size(232, 136);
+			this.axGrid1.TabIndex = 0;
+			this.axGrid1.ButtonClick += new AxFlexCell.__Grid_ButtonClickEventHandler(this.axGrid1_ButtonClick);
+			this.axGrid1.CellChange += new AxFlexCell.__Grid_CellChangeEventHandler(this.axGrid1_CellChange);
+			this.axGrid1.LeaveCell += new AxFlexCell.__Grid_LeaveCellEventHandler(this.axGrid1_LeaveCell);
+			// 
+			// frmDemo5
+			// 
+			this.AutoScaleBaseSize = new System.Drawing.Size(6, 14);
+			this.ClientSize = new System.Drawing.Size(432, 289);
+			this.Controls.AddRange(new System.Windows.Forms.Control[] {
+																		  this.axGrid1});
+			this.Menu = this.mainMenu1;
+			this.Name = "frmDemo5";
+			this.Text = "Demo5";
+			this.WindowState = System.Windows.Forms.FormWindowState.Maximized;
+			this.Resize += new System.EventHandler(this.frmDemo5_Resize);
+			this.Load += new System.EventHandler(this.frmDemo5_Load);
+			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
+			this.ResumeLayout(false);
+
+		}
+		
+
+
+		private void frmDemo5_Load(object sender, System.EventArgs e)
+		{
+			// Painting stays off while cells, merges and charts are set up. It is turned back on
+			// and refreshed once at the end of the load.
+			axGrid1.AutoRedraw = false;
+			axGrid1.Rows = 40;
+			axGrid1.Cols = 10;
+			
+			// Row 1 holds the merged title, so it is taller than the others.
+			axGrid1.set_RowHeight(1, 30);
+
+			(axGrid1.Column(1) as FlexCell.Column).Width = 100;
+			for (int i = 2; i <= 7; i++)			
+			{
+				(axGrid1.Column(i) as FlexCell.Column).Width = 70;
+			}
+
+			 
+
+			(axGrid1.Cell(1, 1) as FlexCell.Cell).Text = "Telephone Expenditure Statistics";
+			(axGrid1.Cell(2, 1) as FlexCell.Cell).Text = "Month";
+			(axGrid1.Cell(3, 1) as FlexCell.Cell).Text = "Call Fee";
+			(axGrid1.Cell(4, 1) as FlexCell.Cell).Text = "Internet Charge";
+			(axGrid1.Cell(2, 2) as FlexCell.Cell).Text = "Jan";
+			(axGrid1.Cell(2, 3) as FlexCell.Cell).Text = "Feb";
+			(axGrid1.Cell(2, 4) as FlexCell.Cell).Text = "Mar";
+			(axGrid1.Cell(2, 5) as FlexCell.Cell).Text = "Apr";
+			(axGrid1.Cell(2, 6) as FlexCell.Cell).Text = "May";
+			(axGrid1.Cell(2, 7) as FlexCell.Cell).Text = "Jun";
+			(axGrid1.Cell(3, 2) as FlexCell.Cell).Text = "198";
+			(axGrid1.Cell(3, 3) as FlexCell.Cell).Text = "128";
+			(axGrid1.Cell(3, 4) as FlexCell.Cell).Text = "156";
+			(axGrid1.Cell(3, 5) as FlexCell.Cell).Text = "156";
+			(axGrid1.Cell(3, 6) as FlexCell.Cell).Text = "98";
+			(axGrid1.Cell(3, 7) as FlexCell.Cell).Text = "100";
+			(axGrid1.Cell(4, 2) as FlexCell.Cell).Text = "50";
+			(axGrid1.Cell(4, 3) as FlexCell.Cell).Text = "86";
+			(axGrid1.Cell(4, 4) as FlexCell.Cell).Text = "160";
+			(axGrid1.Cell(4, 5) as FlexCell.Cell).Text = "136";
+			(axGrid1.Cell(4, 6) as FlexCell.Cell).Text = "190";
+			(axGrid1.Cell(4, 7) as FlexCell.Cell).Text = "196";
+			
+			
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).Merge();
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
+				FlexCell.LineStyleConstants.flexLineThin); 
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			
+			// Each chart is anchored at the top-left cell of its merged, bordered block. The data
+			// source is rows 2 to 4, columns 1 to 7. Plotting by row makes Call Fee and Internet
+			// Charge the two series, with the months as categories.
+			axGrid1.AddChart(6, 1);
+			(axGrid1.Chart(6, 1) as FlexCell.Chart).PlotBy = 
+				FlexCell.PlotTypeConstants.flexPlotByRow;
+			(axGrid1.Chart(6, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+				4, 7);
+			(axGrid1.Chart(6, 1) as FlexCell.Chart).ChartType = 
+				FlexCell.ChartTypeConstants.flexChartColumnClustered;
+			(axGrid1.Chart(6, 1) as FlexCell.Chart).DisplayDataLabels = true;
+			(axGrid1.Chart(6, 1) as FlexCell.Chart).ScaleFont = false;
+			
+
+			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).Merge();
+			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
+				FlexCell.LineStyleConstants.flexLineThin); 
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			
+			axGrid1.AddChart(17, 1);
+			(axGrid1.Chart(17, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+				4, 7);
+			(axGrid1.Chart(17, 1) as FlexCell.Chart).ChartType = 
+				FlexCell.ChartTypeConstants.flexChartLine;
+			(axGrid1.Chart(17, 1) as FlexCell.Chart).ScaleFont = false;
+			
+
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).Merge();
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
+				FlexCell.LineStyleConstants.flexLineThin); 
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			
+			axGrid1.AddChart(28, 1);
+			(axGrid1.Chart(28, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+				4, 7);
+			(axGrid1.Chart(28, 1) as FlexCell.Chart).ChartType = 
+				FlexCell.ChartTypeConstants.flexChartColumnClusteredCombo;
+			(axGrid1.Chart(28, 1) as FlexCell.Chart).DisplayDataLabels = true;
+			(axGrid1.Chart(28, 1) as FlexCell.Chart).ScaleFont = false;
+			
+			
+			
+			stdole.Font MyFont = (stdole.Font)(axGrid1.Cell(1, 1) as FlexCell.Cell).Font;
+			MyFont.Size = 11;
+			
+			(axGrid1.Range(1, 1, 1, 7) as FlexCell.Range).Merge();
+			(axGrid1.Range(1, 1, 2, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignCenterCenter;
+			(axGrid1.Range(3, 1, 4, 1) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignCenterCenter;
+			(axGrid1.Range(3, 2, 4, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignRightCenter;
+			(axGrid1.Range(2, 1, 2, 7) as FlexCell.Range).BackColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Yellow));
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight,
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom,
+				FlexCell.LineStyleConstants.flexLineThin); 
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeInsideVert, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeInsideHorz, 
+				FlexCell.LineStyleConstants.flexLineThin);
+			
+			// Values of 150 or more are shown in blue. LeaveCell applies the same threshold when
+			// cells are edited, so the two must stay in step. Convert.ToInt32 is used here only on
+			// the fixed numeric texts set above.
+			for (int i = 3; i <= 4; i++)
+			{
+				for (int j = 2; j <= 7; j++)
+				{
+
+					if (Convert.ToInt32((axGrid1.Cell(i, j) as FlexCell.Cell).Text) >= 150)
+					{
+						(axGrid1.Cell(i, j) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
+					}
+				
+				}
+
+			}
+
+			
+			(axGrid1.PageSetup as FlexCell.PageSetup).CenterHorizontally = true;
+			(axGrid1.PageSetup as FlexCell.PageSetup).PrintRows = 37;
+			(axGrid1.PageSetup as FlexCell.PageSetup).PrintColumns = 7;
+			axGrid1.AutoRedraw = true;
+			
+			axGrid1.CtlRefresh();
+
+		}
+
+		private void frmDemo5_Resize(object sender, System.EventArgs e)
+		{
+			axGrid1.SetBounds(0, 0, this.ClientRectangle.Width, this.ClientRectangle.Height);    
+		}
+
+		private void mnuQuit_Click(object sender, System.EventArgs e)
+		{
+			this.Close();
+		}
+
+		/// <summary>
+		/// The preview covers the print area set on load: rows 1 to 37 and columns 1 to 7, ending
+		/// at the bottom of the third chart block.
+		/// </summary>
+		private void mnuPrintPreview_Click(object sender, System.EventArgs e)
+		{
+			axGrid1.PrintPreview(40);
+		}
+
+		private void axGrid1_ButtonClick(object sender, AxFlexCell.__Grid_ButtonClickEvent e)
+		{
+
+		}
+
+		
+		/// <summary>
+		/// The dialog is given this grid through mGrid and shown modally, so page setup changes are
+		/// made before control returns.
+		/// </summary>
+		private void mnuPageSetup_Click(object sender, System.EventArgs e)
+		{
+			frmPageSetup frm = new frmPageSetup();
+			(frm as frmPageSetup).mGrid = axGrid1;
+			frm.ShowDialog(); 
+		}
+
+		private void axGrid1_LeaveCell(object sender, AxFlexCell.__Grid_LeaveCellEvent e)
+		{
+			// TryParse lets empty or non-numeric input fall back to black instead of throwing.
+			// Example: "150" turns blue and "149" or "" turns black.
+			if (e.row >= 3 && e.row <= 4 && e.col >= 2 && e.col <= 7 )
+			{
+				int value;
+				if (int.TryParse((axGrid1.Cell(e.row, e.col) as FlexCell.Cell).Text, out value) && value >= 150)
+				{
+					(axGrid1.Cell(e.row, e.col) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
+				}
+				else
+				{
+					(axGrid1.Cell(e.row, e.col) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Black));
+				}
+			}
+
+			// Rows 1 to 4 include the title and month labels as well as the data, because the
+			// charts also read the labels in row 2.
+			if (e.row <= 4)
+			{
+				if (mboolChanged)
+				{
+					mboolChanged = false;
+					axGrid1.CtlRefresh();
+				}
+			}
+
+		}
+
+		private void axGrid1_CellChange(object sender, AxFlexCell.__Grid_CellChangeEvent e)
+		{
+			if (e.row <= 4)
+				mboolChanged = true;
+		}
+	}
+}

@@ -1,0 +1,74 @@
+Partial Class frmDemo7
+	Inherits System.Windows.Forms.Form
+
+	'Form overrides dispose to clean up the component list.
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.  
+	'Do not modify it using the code editor.
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents AxGrid1 As AxFlexCell.AxGrid
+	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmDemo7))
+		Me.MainMenu1 = New System.Windows.Forms.MainMenu
+		Me.MenuItem1 = New System.Windows.Forms.MenuItem
+		Me.MenuItem2 = New System.Windows.Forms.MenuItem
+		Me.AxGrid1 = New AxFlexCell.AxGrid
+		CType(Me.AxGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'MainMenu1
+		'
+		Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1})
+		'
+		'MenuItem1
+		'
+		Me.MenuItem1.Index = 0
+		Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2})
+		Me.MenuItem1.Text = "&File"
+		'
+		'MenuItem2
+		'
+		Me.MenuItem2.Index = 0
+		Me.MenuItem2.Text = "E&xit"
+		'
+		'AxGrid1
+		'
+		Me.AxGrid1.Enabled = True
+		Me.AxGrid1.Name = "AxGrid1"
+		Me.AxGrid1.OcxState = CType(resources.GetObject("AxGrid1.OcxState"), System.Windows.Forms.AxHost.State)
+		Me.AxGrid1.Size = New System.Drawing.Size(216, 152)
+		Me.AxGrid1.TabIndex = 0
+		'
+		'frmDemo7
+		'
+		Me.AutoScale = False
+		Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+		Me.ClientSize = New System.Drawing.Size(632, 453)
+		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.AxGrid1})
+        Me.MaximizeBox = False
+		Me.MaximumSize = New System.Drawing.Size(640, 480)
+		Me.Menu = Me.MainMenu1
+		Me.MinimumSize = New System.Drawing.Size(640, 480)
+		Me.Name = "frmDemo7"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Demo7"
+		CType(Me.AxGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class
