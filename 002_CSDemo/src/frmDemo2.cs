@@ -720,7 +720,7 @@ namespace CSDemo
 			this.axGrid1.DisplayRowIndex = true;
 			this.axGrid1.DisplayFocusRect = true;
 			//set pagesetup
-			this.axGrid1.PageSetup.PaperSize = FlexCell.PaperSizeConstants.A4;
+			this.axGrid1.PageSetup.PaperSize = FlexCell.PaperSizeConstants.cellPaperA4;
 			this.axGrid1.PageSetup.LeftMargin = 2;
 			this.axGrid1.PageSetup.TopMargin = 3;
 			this.axGrid1.PageSetup.RightMargin = 2;
@@ -728,12 +728,12 @@ namespace CSDemo
 			this.axGrid1.PageSetup.HeaderMargin = 2;
 			this.axGrid1.PageSetup.FooterMargin = 2;
 			this.axGrid1.PageSetup.Header = "FlexCell Studio";
-			this.axGrid1.PageSetup.HeaderAlignment = FlexCell.HeaderFooterAlignmentConstants.flxHFLeft;
+			this.axGrid1.PageSetup.HeaderAlignment = FlexCell.HeaderFooterAlignmentConstants.cellLeft;
 			this.axGrid1.PageSetup.HeaderFont.Name = "Courier New";
 			this.axGrid1.PageSetup.HeaderFont.Size = 16;
 			this.axGrid1.PageSetup.HeaderFont.Bold = true;
 			this.axGrid1.PageSetup.Footer = "Page &P Of &N";
-			this.axGrid1.PageSetup.FooterAlignment = FlexCell.HeaderFooterAlignmentConstants.flxHFRight;
+			this.axGrid1.PageSetup.FooterAlignment = FlexCell.HeaderFooterAlignmentConstants.cellRight;
 			this.axGrid1.PageSetup.FooterFont.Name = "Courier New";
 			this.axGrid1.PageSetup.FooterFont.Size = 8;
 			// The prefix keeps the trailing backslash so file names can be appended directly. For
@@ -768,7 +768,7 @@ namespace CSDemo
 			this.axGrid1.DisplayRowIndex = true;
 			this.axGrid1.DisplayFocusRect = true;
 			//set pagesetup
-			this.axGrid1.PageSetup.PaperSize = FlexCell.PaperSizeConstants.A4;
+			this.axGrid1.PageSetup.PaperSize = FlexCell.PaperSizeConstants.cellPaperA4;
 			this.axGrid1.PageSetup.LeftMargin = 2;
 			this.axGrid1.PageSetup.TopMargin = 3;
 			this.axGrid1.PageSetup.RightMargin = 2;
@@ -776,12 +776,12 @@ namespace CSDemo
 			this.axGrid1.PageSetup.HeaderMargin = 2;
 			this.axGrid1.PageSetup.FooterMargin = 2;
 			this.axGrid1.PageSetup.Header = "FlexCell Studio";
-			this.axGrid1.PageSetup.HeaderAlignment = FlexCell.HeaderFooterAlignmentConstants.flxHFLeft;
+			this.axGrid1.PageSetup.HeaderAlignment = FlexCell.HeaderFooterAlignmentConstants.cellLeft;
 			this.axGrid1.PageSetup.HeaderFont.Name = "Courier New";
 			this.axGrid1.PageSetup.HeaderFont.Size = 16;
 			this.axGrid1.PageSetup.HeaderFont.Bold = true;
 			this.axGrid1.PageSetup.Footer = "Page &P Of &N";
-			this.axGrid1.PageSetup.FooterAlignment = FlexCell.HeaderFooterAlignmentConstants.flxHFRight;
+			this.axGrid1.PageSetup.FooterAlignment = FlexCell.HeaderFooterAlignmentConstants.cellRight;
 			this.axGrid1.PageSetup.FooterFont.Name = "Courier New";
 			this.axGrid1.PageSetup.FooterFont.Size = 8;
 		}
@@ -858,47 +858,47 @@ namespace CSDemo
 
 		private void mnuSetAlignment_LeftTop_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignLeftTop;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellLeftTop;
 		}
 
 		private void mnuSetAlignment_LeftCenter_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignLeftCenter;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellLeftCenter;
 		}
 
 		private void mnuSetAlignment_LeftBottom_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignLeftBottom;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellLeftBottom;
 		}
 
 		private void mnuSetAlignment_CenterTop_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignCenterTop;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellCenterTop;
 		}
 
 		private void mnuSetAlignment_CenterCenter_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignCenterCenter;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
 		}
 
 		private void mnuSetAlignment_CenterBottom_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignCenterBottom;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellCenterBottom;
 		}
 
 		private void mnuSetAlignment_RightTop_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignRightTop;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellRightTop;
 		}
 
 		private void mnuSetAlignment_RightCenter_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignRightCenter;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellRightCenter;
 		}
 
 		private void mnuSetAlignment_RightBottom_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.flxAlignRightBottom;
+			this.axGrid1.Selection.Alignment = FlexCell.AlignmentConstants.cellRightBottom;
 		}
 
 		private void mnuSetFontBold_Click(object sender, System.EventArgs e)
@@ -1013,69 +1013,69 @@ namespace CSDemo
 			// Removing borders clears all six edges: the four outer edges plus the inside vertical
 			// and inside horizontal lines. Omitting any of them would leave lines inside or around
 			// a multi-cell selection.
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeLeft, FlexCell.LineStyleConstants.flxLineStyleNone);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeTop, FlexCell.LineStyleConstants.flxLineStyleNone);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeRight, FlexCell.LineStyleConstants.flxLineStyleNone);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeBottom, FlexCell.LineStyleConstants.flxLineStyleNone);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideVertical, FlexCell.LineStyleConstants.flxLineStyleNone);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideHorizontal, FlexCell.LineStyleConstants.flxLineStyleNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideVertical, FlexCell.LineStyleConstants.cellNone);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, FlexCell.LineStyleConstants.cellNone);
 		}
 
 		private void mnuSetBorder_Top_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeTop, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_Bottom_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeBottom, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_Left_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeLeft, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_Right_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeRight, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_InsideHorizontal_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideHorizontal, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_InsideVertical_Click(object sender, System.EventArgs e)
 		{
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideVertical, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideVertical, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_Inside_Click(object sender, System.EventArgs e)
 		{
 			// Both inside directions get thin lines. The outer edges are left as they were.
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideHorizontal, FlexCell.LineStyleConstants.flxLineStyleThin);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeInsideVertical, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, FlexCell.LineStyleConstants.cellThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellInsideVertical, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_OuterThin_Click(object sender, System.EventArgs e)
 		{
 			// Only the four outer edges are set. Any inside lines already on the selection stay as
 			// they are.
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeLeft, FlexCell.LineStyleConstants.flxLineStyleThin);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeTop, FlexCell.LineStyleConstants.flxLineStyleThin);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeRight, FlexCell.LineStyleConstants.flxLineStyleThin);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeBottom, FlexCell.LineStyleConstants.flxLineStyleThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin);
 		}
 
 		private void mnuSetBorder_OuterThick_Click(object sender, System.EventArgs e)
 		{
 			// The same four outer edges as the thin variant, drawn thick. Inside lines are
 			// untouched.
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeLeft, FlexCell.LineStyleConstants.flxLineStyleThick);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeTop, FlexCell.LineStyleConstants.flxLineStyleThick);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeRight, FlexCell.LineStyleConstants.flxLineStyleThick);
-			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.flxEdgeBottom, FlexCell.LineStyleConstants.flxLineStyleThick);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThick);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThick);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThick);
+			this.axGrid1.Selection.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThick);
 		}
 
 		private void mnuMerge_Click(object sender, System.EventArgs e)

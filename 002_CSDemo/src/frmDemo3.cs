@@ -131,23 +131,23 @@ namespace CSDemo
 			//Hide the first column.
 			axGrid1.Column(0).Width = 0;
 			
-			axGrid1.SelectionMode = FlexCell.SelectionModeContrants.flexSelectionFree ;
+			axGrid1.SelectionMode = FlexCell.SelectionModeContrants.cellSelectionFree ;
 			axGrid1.DisplayFocusRect = false;
-			axGrid1.ReadOnlyFocusRect = FlexCell.FocusrectConstants.flexFocusrectNone ;
+			axGrid1.ReadOnlyFocusRect = FlexCell.FocusrectConstants.Solid ;
 			//no need for horizontal scrollbars
-			axGrid1.ScrollBars = ScrollBarsConstants.flexScrollBarVertical;
+			axGrid1.ScrollBars = ScrollBarsConstants.cellScrollBarVertical;
 			//set up how the grid is going to look - first, draw cell borders
 			axGrid1.CellBorderColor = axGrid1.GridColor ;
 			//and grid lines.
 			axGrid1.GridColor = axGrid1.BackColor1;
 			//Set up the cell borders inside the properties.
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeLeft  ,FlexCell.LineStyleConstants .flexThinLine);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeLeft  ,FlexCell.LineStyleConstants.cellThin);
 			// Rows 1 to 21 in columns 2 and 3 get a thin line on every edge and on both diagonals.
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeTop   ,FlexCell.LineStyleConstants .flexThinLine);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeRight ,FlexCell.LineStyleConstants .flexThinLine);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeBottom,FlexCell.LineStyleConstants .flexThinLine);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeBRD   ,FlexCell.LineStyleConstants .flexThinLine);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants .flexEdgeBLD   ,FlexCell.LineStyleConstants .flexThinLine);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeTop   ,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeRight ,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellDiagonalDown   ,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellDiagonalUp   ,FlexCell.LineStyleConstants.cellThin);
 
 			//For the sake of this example, we assume that our assembly is located in the same directory as the example.
 			string sExeDir;
@@ -157,7 +157,7 @@ namespace CSDemo
 			sExeDir = System.Reflection.Assembly.GetExecutingAssembly().Location.Substring (0 ,a);
 
 			// Centring column 1 keeps the category images in the middle of that column.
-			axGrid1.Range (1,1,axGrid1.Rows -1 ,1).Alignment = FlexCell.AlignmentConstants .flexAlignCenterCenter  ;
+			axGrid1.Range (1,1,axGrid1.Rows -1 ,1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter  ;
 			//add module level images to this grid.
 			axGrid1.Images.Add (sExeDir+"Image1.bmp","Image1");
 			axGrid1.Images.Add (sExeDir+"Image2.bmp","Image2");
@@ -170,18 +170,18 @@ namespace CSDemo
 			axGrid1.Range (1,2,1,3).Merge ();
 			//we use the default Text cell type for Appearance, but we chenge the types of the cells 
 			//we also use pickable list boxes, for the corresponding properties
-			axGrid1.Cell (2,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
+			axGrid1.Cell (2,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			// Every dropdown cell needs a matching case in axGrid1_ComboDropDown, or its list
 			// stays as it was.
-			axGrid1.Cell (4,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
-			axGrid1.Cell (7,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
+			axGrid1.Cell (4,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
+			axGrid1.Cell (7,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			//We also use button cells for the colors and the picture.
-			axGrid1.Cell (3,3).CellType  = FlexCell.TypeConstants .flexCellTypeButton ;
+			axGrid1.Cell (3,3).CellType  = FlexCell.TypeConstants.cellButton ;
 			// Every button cell needs a matching case in axGrid1_ButtonClick, or clicking it
 			// changes nothing.
-			axGrid1.Cell (6,3).CellType  = FlexCell.TypeConstants .flexCellTypeButton ;
-			axGrid1.Cell (8,3).CellType  = FlexCell.TypeConstants .flexCellTypeButton ;
-			axGrid1.Cell (9,3).CellType  = FlexCell.TypeConstants .flexCellTypeButton ;
+			axGrid1.Cell (6,3).CellType  = FlexCell.TypeConstants.cellButton ;
+			axGrid1.Cell (8,3).CellType  = FlexCell.TypeConstants.cellButton ;
+			axGrid1.Cell (9,3).CellType  = FlexCell.TypeConstants.cellButton ;
 
 			//Fill in the Appearance Categories
 			axGrid1.Cell (2,2).Text = "Appearance" ;
@@ -208,10 +208,10 @@ namespace CSDemo
 			//Merge the "Behavior" cell.
 			axGrid1.Range (10,2,10,3).Merge ();
 
-			axGrid1.Cell (12,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
-			axGrid1.Cell (13,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
-			axGrid1.Cell (14,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
-			axGrid1.Cell (11,3).CellType  = FlexCell.TypeConstants .flexCellTypeDropdownList ;
+			axGrid1.Cell (12,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
+			axGrid1.Cell (13,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
+			axGrid1.Cell (14,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
+			axGrid1.Cell (11,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 
 			//Fill in the Behavior Categories
 			axGrid1.Cell (11,2).Text = "AutoRedraw" ;
@@ -229,7 +229,7 @@ namespace CSDemo
 			axGrid1.Cell (15,2).Font.Bold = true;
 			//Merge the "Font" cell.
 			axGrid1.Range (15,2,15,3).Merge ();
-			axGrid1.Cell (16,3).CellType = TypeConstants.flexCellTypeButton ;
+			axGrid1.Cell (16,3).CellType = TypeConstants.cellButton ;
 			axGrid1.Cell (16,2).Text = "Font" ;
 			axGrid1.Cell (16,3).Text = "Tahoma";
 			//Position category

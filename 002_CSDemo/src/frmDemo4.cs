@@ -188,23 +188,23 @@ namespace CSDemo
 
 			// '//Set column format
 			(axGrid1.Column(1) as FlexCell.Column).CellType = 
-				FlexCell.TypeConstants.flexTextBox;
+				FlexCell.TypeConstants.cellTextBox;
             (axGrid1.Column(2) as FlexCell.Column).CellType = 
-				FlexCell.TypeConstants.flexComboBox;
+				FlexCell.TypeConstants.cellComboBox;
             (axGrid1.Column(3) as FlexCell.Column).CellType = 
-				FlexCell.TypeConstants.flexTextBox;
+				FlexCell.TypeConstants.cellTextBox;
             (axGrid1.Column(4) as FlexCell.Column).CellType = 
-				FlexCell.TypeConstants.flexCheckBox;
+				FlexCell.TypeConstants.cellCheckBox;
             (axGrid1.Column(5) as FlexCell.Column).CellType = 
-				FlexCell.TypeConstants.flexTextBox;
+				FlexCell.TypeConstants.cellTextBox;
 
 
 			(axGrid1.Column(1) as FlexCell.Column).Mask = 
-				FlexCell.MaskConstants.flexMask_Normal;
+				FlexCell.MaskConstants.cellNoMask;
 			(axGrid1.Column(2) as FlexCell.Column).Mask = 
-				FlexCell.MaskConstants.flexMask_Normal;
+				FlexCell.MaskConstants.cellNoMask;
 			(axGrid1.Column(3) as FlexCell.Column).Mask =
-				FlexCell.MaskConstants.flexMask_NoneNegNumeric;
+				FlexCell.MaskConstants.cellNumeric;
 			(axGrid1.Column(3) as FlexCell.Column).DecimalLength = 0;
 			
 

@@ -176,62 +176,62 @@ namespace CSDemo
 			
 			
 			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
-				FlexCell.LineStyleConstants.flexLineThin); 
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
-				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+				FlexCell.LineStyleConstants.cellThin); 
+			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+				FlexCell.LineStyleConstants.cellThin);
 			
 			// Each chart is anchored at the top-left cell of its merged, bordered block. The data
 			// source is rows 2 to 4, columns 1 to 7. Plotting by row makes Call Fee and Internet
 			// Charge the two series, with the months as categories.
 			axGrid1.AddChart(6, 1);
 			(axGrid1.Chart(6, 1) as FlexCell.Chart).PlotBy = 
-				FlexCell.PlotTypeConstants.flexPlotByRow;
+				FlexCell.PlotTypeConstants.cellRows;
 			(axGrid1.Chart(6, 1) as FlexCell.Chart).SetDataSource(2, 1, 
 				4, 7);
 			(axGrid1.Chart(6, 1) as FlexCell.Chart).ChartType = 
-				FlexCell.ChartTypeConstants.flexChartColumnClustered;
+				FlexCell.ChartTypeConstants.cellColumnClustered;
 			(axGrid1.Chart(6, 1) as FlexCell.Chart).DisplayDataLabels = true;
 			(axGrid1.Chart(6, 1) as FlexCell.Chart).ScaleFont = false;
 			
 
 			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).Merge();
-			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
-				FlexCell.LineStyleConstants.flexLineThin); 
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
-				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+				FlexCell.LineStyleConstants.cellThin); 
+			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+				FlexCell.LineStyleConstants.cellThin);
 			
 			axGrid1.AddChart(17, 1);
 			(axGrid1.Chart(17, 1) as FlexCell.Chart).SetDataSource(2, 1, 
 				4, 7);
 			(axGrid1.Chart(17, 1) as FlexCell.Chart).ChartType = 
-				FlexCell.ChartTypeConstants.flexChartLine;
+				FlexCell.ChartTypeConstants.cellLine;
 			(axGrid1.Chart(17, 1) as FlexCell.Chart).ScaleFont = false;
 			
 
 			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom, 
-				FlexCell.LineStyleConstants.flexLineThin); 
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
-				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+				FlexCell.LineStyleConstants.cellThin); 
+			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+				FlexCell.LineStyleConstants.cellThin);
 			
 			axGrid1.AddChart(28, 1);
 			(axGrid1.Chart(28, 1) as FlexCell.Chart).SetDataSource(2, 1, 
 				4, 7);
 			(axGrid1.Chart(28, 1) as FlexCell.Chart).ChartType = 
-				FlexCell.ChartTypeConstants.flexChartColumnClusteredCombo;
+				FlexCell.ChartTypeConstants.cell3DColumnClustered;
 			(axGrid1.Chart(28, 1) as FlexCell.Chart).DisplayDataLabels = true;
 			(axGrid1.Chart(28, 1) as FlexCell.Chart).ScaleFont = false;
 			
@@ -241,22 +241,22 @@ namespace CSDemo
 			MyFont.Size = 11;
 			
 			(axGrid1.Range(1, 1, 1, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(1, 1, 2, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignCenterCenter;
-			(axGrid1.Range(3, 1, 4, 1) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignCenterCenter;
-			(axGrid1.Range(3, 2, 4, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.flexAlignRightCenter;
+			(axGrid1.Range(1, 1, 2, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			(axGrid1.Range(3, 1, 4, 1) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			(axGrid1.Range(3, 2, 4, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellRightCenter;
 			(axGrid1.Range(2, 1, 2, 7) as FlexCell.Range).BackColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Yellow));
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeRight,
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeBottom,
-				FlexCell.LineStyleConstants.flexLineThin); 
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeInsideVert, 
-				FlexCell.LineStyleConstants.flexLineThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.flexEdgeInsideHorz, 
-				FlexCell.LineStyleConstants.flexLineThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight,
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom,
+				FlexCell.LineStyleConstants.cellThin); 
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellInsideVertical, 
+				FlexCell.LineStyleConstants.cellThin);
+			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, 
+				FlexCell.LineStyleConstants.cellThin);
 			
 			// Values of 150 or more are shown in blue. LeaveCell applies the same threshold when
 			// cells are edited, so the two must stay in step. Convert.ToInt32 is used here only on

@@ -127,7 +127,7 @@ namespace CSDemo
 			// change. It is switched back on, and the grid refreshed, at the end of this method.
 			axGrid1.AutoRedraw =false ;
 			axGrid1.Cols = 4 ;
-			axGrid1.ReadOnlyFocusRect =FlexCell.FocusrectConstants.flexFocusNone ;
+			axGrid1.ReadOnlyFocusRect =FlexCell.FocusrectConstants.Solid ;
 			axGrid1.DisplayRowIndex =true ;
 			axGrid1.GridColor =System.Drawing.Color.White ;
 			axGrid1.PageSetup .CenterHorizontally =true ;
@@ -145,7 +145,7 @@ namespace CSDemo
 			axGrid1.Cell (0, 3).Text ="C";
 
 			axGrid1.Cell (1, 1).Text ="A grid with excellent picture and text";
-			axGrid1.Cell (1, 1).Alignment =FlexCell.AlignmentConstants.flexAlignCenterCenter ;
+			axGrid1.Cell (1, 1).Alignment =FlexCell.AlignmentConstants.cellCenterCenter ;
 			axGrid1.Cell (1, 1).Font.Size =16 ;
 			axGrid1.Cell (1, 1).Font.Bold =true ;
 			axGrid1.Range (1, 1, 1, 3).Merge();  
@@ -170,7 +170,7 @@ namespace CSDemo
 			axGrid1.Range (3, 1, 3, 2).Merge(); 
 			
 			axGrid1.Cell (3, 3).WrapText =true;
-			axGrid1.Cell (3, 3).Alignment =FlexCell.AlignmentConstants.flexAlignLeftCenter;
+			axGrid1.Cell (3, 3).Alignment =FlexCell.AlignmentConstants.cellLeftCenter;
             axGrid1.Cell(3, 3).Text = "    Since V2.18, FlexCell Grid Control provides image cell. Using this new feature, you can create a grid with excellent picture and text easily.\n\n    The alignment of the image in a cell can be changed by setting Alignment Property of the cell. If the horizontal alignment type of the cell is General, the image will zoom automatically according to the cell width to fill up the cell horizontally. If the vertical alignment type of the cell is General, the image will zoom automatically according to the cell height to fill up the cell vertically.\n\n    This example program is to demonstrate how to set image for cell. If you are using FlexCell grid designer, you can work out a same grid without any programming.";
 			axGrid1.Cell (5, 1).Font.Bold =true ;
 			axGrid1.Cell (5, 1).Text ="Related programming interfaces";
@@ -221,16 +221,16 @@ namespace CSDemo
 			axGrid1.Range (7, 1, 15, 3).FontName  = "Tahoma";
 			axGrid1.Range (7, 1, 15, 3).FontSize  = 8 ;
 
-			axGrid1.Range (7, 2, 15, 2).Alignment =FlexCell.AlignmentConstants.flexAlignCenterCenter; 
+			axGrid1.Range (7, 2, 15, 2).Alignment =FlexCell.AlignmentConstants.cellCenterCenter; 
 
-			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.flexEdgeLeft, 
-				FlexCell.LineStyleConstants.flexLineThin);     
-			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.flexEdgeTop, 
-				FlexCell.LineStyleConstants.flexLineThin); 
-			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.flexEdgeRight, 
-				FlexCell.LineStyleConstants.flexLineThin); 
-			axGrid1.Range (6, 1, 15, 1).set_Borders (FlexCell.EdgeConstants.flexEdgeBottom, 
-				FlexCell.LineStyleConstants.flexLineThin); 
+			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+				FlexCell.LineStyleConstants.cellThin);     
+			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+				FlexCell.LineStyleConstants.cellThin); 
+			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+				FlexCell.LineStyleConstants.cellThin); 
+			axGrid1.Range (6, 1, 15, 1).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom, 
+				FlexCell.LineStyleConstants.cellThin); 
 
 			// Editing is blocked only after all content has been written.
 			axGrid1.ReadOnly =true ;

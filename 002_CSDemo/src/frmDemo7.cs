@@ -106,15 +106,15 @@ namespace CSDemo
 			axGrid1.AllowUserSort =true ;
 			axGrid1.AllowUserResizing =false ;
 			axGrid1.DisplayFocusRect =false ;
-			axGrid1.SelectionMode =FlexCell.SelectionModeContrants.flexSelectionListBox ;
+			axGrid1.SelectionMode =FlexCell.SelectionModeContrants.cellSelectionByRow ;
 			axGrid1.Cols =6 ;
-			axGrid1.Column (1).UserSortIndicator=FlexCell.SortIndicatorConstants.flexSortAscending;
-			axGrid1.Column (2).UserSortIndicator=FlexCell.SortIndicatorConstants.flexSortAscending;
-			axGrid1.Column (3).UserSortIndicator=FlexCell.SortIndicatorConstants.flexSortAscending;
-			axGrid1.Column (4).UserSortIndicator=FlexCell.SortIndicatorConstants.flexSortAscending;
+			axGrid1.Column (1).UserSortIndicator=FlexCell.SortIndicatorConstants.cellSortIndicatorAscending;
+			axGrid1.Column (2).UserSortIndicator=FlexCell.SortIndicatorConstants.cellSortIndicatorAscending;
+			axGrid1.Column (3).UserSortIndicator=FlexCell.SortIndicatorConstants.cellSortIndicatorAscending;
+			axGrid1.Column (4).UserSortIndicator=FlexCell.SortIndicatorConstants.cellSortIndicatorAscending;
 			// Amount starts with a descending sort indicator; the other sortable columns start
 			// ascending.
-			axGrid1.Column (5).UserSortIndicator=FlexCell.SortIndicatorConstants.flexSortDescending;
+			axGrid1.Column (5).UserSortIndicator=FlexCell.SortIndicatorConstants.cellSortIndicatorDescending;
 
 			axGrid1.Column (0).Width =18;
 			axGrid1.Column (1).Width=200 ;
@@ -122,13 +122,13 @@ namespace CSDemo
 			axGrid1.Column (3).Width =90 ;
 			axGrid1.Column (4).Width =75 ;
 			axGrid1.Column (5).Width =75 ;
-			axGrid1.Column (3).Alignment =FlexCell.AlignmentConstants.flexAlignRightCenter;
-			axGrid1.Column (4).Alignment =FlexCell.AlignmentConstants.flexAlignRightCenter;
-			axGrid1.Column (5).Alignment =FlexCell.AlignmentConstants.flexAlignRightCenter;
+			axGrid1.Column (3).Alignment =FlexCell.AlignmentConstants.cellRightCenter;
+			axGrid1.Column (4).Alignment =FlexCell.AlignmentConstants.cellRightCenter;
+			axGrid1.Column (5).Alignment =FlexCell.AlignmentConstants.cellRightCenter;
 
-			axGrid1.Column (3).Mask  =FlexCell.MaskConstants.flexMaskCurrency ; 
-			axGrid1.Column (4).Mask  =FlexCell.MaskConstants.flexMaskCurrency ;
-			axGrid1.Column (5).Mask  =FlexCell.MaskConstants.flexMaskCurrency ;
+			axGrid1.Column (3).Mask  =FlexCell.MaskConstants.cellValue ; 
+			axGrid1.Column (4).Mask  =FlexCell.MaskConstants.cellValue ;
+			axGrid1.Column (5).Mask  =FlexCell.MaskConstants.cellValue ;
 			// Quantity (column 4) gets no decimal length, since it is read as a whole number.
 			axGrid1.Column (3).DecimalLength =2 ;
 			axGrid1.Column (5).DecimalLength =2 ;
@@ -136,9 +136,9 @@ namespace CSDemo
 			axGrid1.Column (1).Locked  =true ;
 			axGrid1.Column (2).Locked  =true ;
 			axGrid1.Column (5).Locked  =true ;
-			axGrid1.Cell (0, 3).Alignment =FlexCell.AlignmentConstants.flexAlignCenterCenter;
-			axGrid1.Cell (0, 4).Alignment =FlexCell.AlignmentConstants.flexAlignCenterCenter;
-			axGrid1.Cell (0, 5).Alignment =FlexCell.AlignmentConstants.flexAlignCenterCenter;
+			axGrid1.Cell (0, 3).Alignment =FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Cell (0, 4).Alignment =FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Cell (0, 5).Alignment =FlexCell.AlignmentConstants.cellCenterCenter;
 			axGrid1.Cell (0, 1).Text ="Component Name";  
 			axGrid1.Cell (0, 2).Text ="Company";  
 			axGrid1.Cell (0, 3).Text ="Unit Price"; 

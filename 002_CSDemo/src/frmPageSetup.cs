@@ -90,11 +90,11 @@ namespace CSDemo
             // next line.
             cboPaperSize.SelectedIndex = 8;
             // Any orientation other than portrait is shown as landscape.
-            if (mGrid.PageSetup.Orientation == FlexCell.OrientationConstants.flexPortrait) optPortrait.Checked = true; else optLandscape.Checked = true;
+            if (mGrid.PageSetup.Orientation == FlexCell.OrientationConstants.cellPortrait) optPortrait.Checked = true; else optLandscape.Checked = true;
             // A paper size value n from 1 to 41 selects item n - 1. For example, value 9 selects
             // index 8, the A4 entry. Custom size is tested first because it has no place in that
             // arithmetic.
-            if (mGrid.PageSetup.PaperSize == FlexCell.PaperSizeConstants.flexPaperSizeCustom) cboPaperSize.SelectedIndex = 41; else cboPaperSize.SelectedIndex = ((int)mGrid.PageSetup.PaperSize% 42) - 1;
+            if (mGrid.PageSetup.PaperSize == FlexCell.PaperSizeConstants.cellPaperUser) cboPaperSize.SelectedIndex = 41; else cboPaperSize.SelectedIndex = ((int)mGrid.PageSetup.PaperSize% 42) - 1;
             // The counts and margins travel as text. btnOK_Click parses them back from Text, so
             // the formatting here must stay parseable there.
             nudPrintTitleRows.Text = mGrid.PageSetup.PrintTitleRows.ToString();
@@ -137,12 +137,12 @@ namespace CSDemo
         /// </summary>
         private void btnOK_Click(object sender, System.EventArgs e)
         {
-            if (optPortrait.Checked) mGrid.PageSetup.Orientation = FlexCell.OrientationConstants.flexPortrait; else mGrid.PageSetup.Orientation = FlexCell.OrientationConstants.flexLandscape;
+            if (optPortrait.Checked) mGrid.PageSetup.Orientation = FlexCell.OrientationConstants.cellPortrait; else mGrid.PageSetup.Orientation = FlexCell.OrientationConstants.cellLandscape;
 
             // This is the inverse of the load mapping. Index 41 means custom, and any other index
             // i gives paper size i + 1, so index 8 gives 9.
             if (cboPaperSize.SelectedIndex == 41)
-                mGrid.PageSetup.PaperSize = FlexCell.PaperSizeConstants.flexPaperSizeCustom;
+                mGrid.PageSetup.PaperSize = FlexCell.PaperSizeConstants.cellPaperUser;
             else
                 mGrid.PageSetup.PaperSize = (FlexCell.PaperSizeConstants)cboPaperSize.SelectedIndex + 1;
 

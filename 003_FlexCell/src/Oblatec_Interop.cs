@@ -36,6 +36,11 @@ namespace FlexCell
         /// </summary>
         [DispId(1610809371)]
         public virtual extern void SetSeriesColor(int Series, [In()][ComAliasName("stdole.OLE_COLOR")] uint Color);
+
+        public virtual extern ChartTypeConstants ChartType { get; set; }
+        public virtual extern PlotTypeConstants PlotBy { get; set; }
+        public virtual extern bool DisplayDataLabels { get; set; }
+        public virtual extern bool ScaleFont { get; set; }
     }
 
     [ClassInterfaceAttribute(ClassInterfaceType.None)]
@@ -55,6 +60,20 @@ namespace FlexCell
 
         [DispId(1610809369)]
         public virtual extern void Refresh();
+
+        public virtual extern string Text { get; set; }
+        public virtual extern TypeConstants CellType { get; set; }
+        public virtual extern stdole.StdFont Font { get; }
+        public virtual extern uint ForeColor { get; set; }
+        public virtual extern uint BackColor { get; set; }
+        public virtual extern AlignmentConstants Alignment { get; set; }
+        public virtual extern bool WrapText { get; set; }
+        public virtual extern double DoubleValue { get; }
+        public virtual extern int LongValue { get; }
+        public virtual extern float SingleValue { get; }
+        public virtual extern string ImageKey { get; }
+        public virtual extern int Row { get; }
+        public virtual extern int Col { get; }
     }
 
     [ClassInterfaceAttribute(ClassInterfaceType.None)]
@@ -91,6 +110,9 @@ namespace FlexCell
 
         [DispId(1610809358)]
         public virtual extern void DropDown();
+
+        public virtual extern stdole.StdFont Font { get; }
+        public virtual extern bool Locked { get; set; }
     }
 
     [GuidAttribute("433DD1E9-0C2B-4DB3-91D4-D1101A5B20B8")]
@@ -290,6 +312,63 @@ namespace FlexCell
         /// </summary>
         [DispId(1610809543)]
         public virtual extern void RefreshCell(int Row, int Col);
+
+        public virtual extern int Rows { get; set; }
+        public virtual extern int Cols { get; set; }
+        public virtual extern bool AutoRedraw { get; set; }
+        public virtual extern bool AllowUserResizing { get; set; }
+        public virtual extern bool AllowUserSort { get; set; }
+        public virtual extern AppearanceConstants Appearance { get; set; }
+        public virtual extern AppearanceConstants ScrollBarStyle { get; set; }
+        public virtual extern AppearanceConstants FixedRowColStyle { get; set; }
+        public virtual extern uint BackColor1 { get; set; }
+        public virtual extern uint BackColor2 { get; set; }
+        public virtual extern uint BackColorBkg { get; set; }
+        public virtual extern uint BackColorFixed { get; set; }
+        public virtual extern uint BackColorFixedSel { get; set; }
+        public virtual extern uint BackColorScrollBar { get; set; }
+        public virtual extern uint CellBorderColor { get; set; }
+        public virtual extern uint GridColor { get; set; }
+        public virtual extern bool DisplayFocusRect { get; set; }
+        public virtual extern bool DisplayRowIndex { get; set; }
+        public virtual extern bool ReadOnly { get; set; }
+        public virtual extern FocusrectConstants ReadOnlyFocusRect { get; set; }
+        public virtual extern ScrollBarsConstants ScrollBars { get; set; }
+        public virtual extern SelectionModeContrants SelectionMode { get; set; }
+        public virtual extern Cell ActiveCell { get; }
+        public virtual extern Selection Selection { get; }
+        public virtual extern Images Images { get; }
+        public virtual extern PageSetup PageSetup { get; }
+        public virtual extern stdole.StdFont DefaultFont { get; }
+        public virtual extern short get_RowHeight(int Row);
+        public virtual extern void set_RowHeight(int Row, short pVal);
+
+        public virtual extern void _VtblGap7_482();
+        public virtual extern event __Grid_AfterUserSortEventHandler AfterUserSort;
+        public virtual extern event __Grid_BeforeUserSortEventHandler BeforeUserSort;
+        public virtual extern event __Grid_ButtonClickEventHandler ButtonClick;
+        public virtual extern event __Grid_CellChangeEventHandler CellChange;
+        public virtual extern event __Grid_ClickEventHandler Click;
+        public virtual extern event __Grid_ColWidthChangeEventHandler ColWidthChange;
+        public virtual extern event __Grid_ComboClickEventHandler ComboClick;
+        public virtual extern event __Grid_ComboDropDownEventHandler ComboDropDown;
+        public virtual extern event __Grid_DblClickEventHandler DblClick;
+        public virtual extern event __Grid_EditRowEventHandler EditRow;
+        public virtual extern event __Grid_EnterRowEventHandler EnterRow;
+        public virtual extern event __Grid_GetCellTextEventHandler GetCellText;
+        public virtual extern event __Grid_KeyDownEventHandler KeyDown;
+        public virtual extern event __Grid_KeyPressEventHandler KeyPress;
+        public virtual extern event __Grid_KeyUpEventHandler KeyUp;
+        public virtual extern event __Grid_LeaveCellEventHandler LeaveCell;
+        public virtual extern event __Grid_LeaveRowEventHandler LeaveRow;
+        public virtual extern event __Grid_MaskErrorEventHandler MaskError;
+        public virtual extern event __Grid_MouseDownEventHandler MouseDown;
+        public virtual extern event __Grid_MouseMoveEventHandler MouseMove;
+        public virtual extern event __Grid_MouseUpEventHandler MouseUp;
+        public virtual extern event __Grid_RowColChangeEventHandler RowColChange;
+        public virtual extern event __Grid_RowHeightChangeEventHandler RowHeightChange;
+        public virtual extern event __Grid_ScrollEventHandler Scroll;
+        public virtual extern event __Grid_SetCellTextEventHandler SetCellText;
     }
 
     [ClassInterfaceAttribute(ClassInterfaceType.None)]
@@ -437,6 +516,14 @@ namespace FlexCell
 
         [DispId(1610809374)]
         public virtual extern void DeleteByCol();
+
+        public virtual extern AlignmentConstants Alignment { get; set; }
+        public virtual extern uint BackColor { get; set; }
+        public virtual extern uint ForeColor { get; set; }
+        public virtual extern string FontName { get; set; }
+        public virtual extern float FontSize { get; set; }
+        public virtual extern LineStyleConstants get_Borders(EdgeConstants Edge);
+        public virtual extern void set_Borders(EdgeConstants Edge, LineStyleConstants pVal);
     }
 
     [GuidAttribute("BEC3A665-B408-43D3-8FC9-641F6B063772")]
@@ -470,6 +557,16 @@ namespace FlexCell
         /// </summary>
         [DispId(1610809357)]
         public virtual extern void Sort([In][Out()] ref SortConstants Order);
+
+        public virtual extern TypeConstants CellType { get; set; }
+        public virtual extern short Width { get; set; }
+        public virtual extern MaskConstants Mask { get; set; }
+        public virtual extern short DecimalLength { get; set; }
+        public virtual extern int MaxLength { get; set; }
+        public virtual extern string FormatString { get; set; }
+        public virtual extern AlignmentConstants Alignment { get; set; }
+        public virtual extern bool Locked { get; set; }
+        public virtual extern SortIndicatorConstants UserSortIndicator { get; set; }
     }
     
     [GuidAttribute("E392316C-FF81-4375-8CCB-BF3F30DAD4CB")]

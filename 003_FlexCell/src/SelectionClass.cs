@@ -46,5 +46,19 @@ namespace FlexCell
         public virtual extern void InsertRows();
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003001e)]
         public virtual extern void InsertCols();
+
+        public virtual extern AlignmentConstants Alignment { get; set; }
+        public virtual extern uint BackColor { get; set; }
+        public virtual extern uint ForeColor { get; set; }
+        public virtual extern string FontName { get; set; }
+        public virtual extern float FontSize { get; set; }
+        public virtual extern LineStyleConstants get_Borders(EdgeConstants Edge);
+        public virtual extern void set_Borders(EdgeConstants Edge, LineStyleConstants pVal);
+        public virtual extern bool FontBold { get; set; }
+        public virtual extern bool FontItalic { get; set; }
+        public virtual extern bool FontUnderline { get; set; }
+        public virtual extern bool Locked { get; set; }
+        public virtual extern bool MergeCells { get; set; }
+        public virtual extern bool WrapText { get; set; }
     }
 }

@@ -27,5 +27,18 @@ namespace FlexCell
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030019)]
         void Refresh();
+        string Text { get; set; }
+        TypeConstants CellType { get; set; }
+        stdole.StdFont Font { get; }
+        uint ForeColor { get; set; }
+        uint BackColor { get; set; }
+        AlignmentConstants Alignment { get; set; }
+        bool WrapText { get; set; }
+        double DoubleValue { get; }
+        int LongValue { get; }
+        float SingleValue { get; }
+        string ImageKey { get; }
+        int Row { get; }
+        int Col { get; }
     }
 }

@@ -19,5 +19,9 @@ namespace FlexCell
         /// </summary>
         [DispId(0x6003001b), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void SetSeriesColor([In] int Series, [In, ComAliasName("stdole.OLE_COLOR")] uint Color);
+        ChartTypeConstants ChartType { get; set; }
+        PlotTypeConstants PlotBy { get; set; }
+        bool DisplayDataLabels { get; set; }
+        bool ScaleFont { get; set; }
     }
 }

@@ -17,5 +17,14 @@ namespace FlexCell
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003000d)]
         void Sort([In, Out] ref SortConstants Order);
+        TypeConstants CellType { get; set; }
+        short Width { get; set; }
+        MaskConstants Mask { get; set; }
+        short DecimalLength { get; set; }
+        int MaxLength { get; set; }
+        string FormatString { get; set; }
+        AlignmentConstants Alignment { get; set; }
+        bool Locked { get; set; }
+        SortIndicatorConstants UserSortIndicator { get; set; }
     }
 }

@@ -36,5 +36,7 @@ namespace FlexCell
         string get_ListItem([In] short ListIndex);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003000e)]
         void DropDown();
+        stdole.StdFont Font { get; }
+        bool Locked { get; set; }
     }
 }

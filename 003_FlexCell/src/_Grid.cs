@@ -104,5 +104,35 @@ namespace FlexCell
         /// </summary>
         [DispId(0x600300c7), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void RefreshCell([In] int Row, [In] int Col);
+        int Rows { get; set; }
+        int Cols { get; set; }
+        bool AutoRedraw { get; set; }
+        bool AllowUserResizing { get; set; }
+        bool AllowUserSort { get; set; }
+        AppearanceConstants Appearance { get; set; }
+        AppearanceConstants ScrollBarStyle { get; set; }
+        AppearanceConstants FixedRowColStyle { get; set; }
+        uint BackColor1 { get; set; }
+        uint BackColor2 { get; set; }
+        uint BackColorBkg { get; set; }
+        uint BackColorFixed { get; set; }
+        uint BackColorFixedSel { get; set; }
+        uint BackColorScrollBar { get; set; }
+        uint CellBorderColor { get; set; }
+        uint GridColor { get; set; }
+        bool DisplayFocusRect { get; set; }
+        bool DisplayRowIndex { get; set; }
+        bool ReadOnly { get; set; }
+        FocusrectConstants ReadOnlyFocusRect { get; set; }
+        ScrollBarsConstants ScrollBars { get; set; }
+        SelectionModeContrants SelectionMode { get; set; }
+        Cell ActiveCell { get; }
+        Selection Selection { get; }
+        Images Images { get; }
+        PageSetup PageSetup { get; }
+        stdole.StdFont DefaultFont { get; }
+        short get_RowHeight([In] int Row);
+        void set_RowHeight([In] int Row, [In] short pVal);
     }
 }
+

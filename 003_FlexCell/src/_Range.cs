@@ -33,5 +33,12 @@ namespace FlexCell
         void DeleteByRow();
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003001e)]
         void DeleteByCol();
+        AlignmentConstants Alignment { get; set; }
+        uint BackColor { get; set; }
+        uint ForeColor { get; set; }
+        string FontName { get; set; }
+        float FontSize { get; set; }
+        LineStyleConstants get_Borders([In] EdgeConstants Edge);
+        void set_Borders([In] EdgeConstants Edge, [In] LineStyleConstants pVal);
     }
 }

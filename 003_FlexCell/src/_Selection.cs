@@ -40,5 +40,18 @@ namespace FlexCell
         void InsertRows();
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003001e)]
         void InsertCols();
+        AlignmentConstants Alignment { get; set; }
+        uint BackColor { get; set; }
+        uint ForeColor { get; set; }
+        string FontName { get; set; }
+        float FontSize { get; set; }
+        LineStyleConstants get_Borders([In] EdgeConstants Edge);
+        void set_Borders([In] EdgeConstants Edge, [In] LineStyleConstants pVal);
+        bool FontBold { get; set; }
+        bool FontItalic { get; set; }
+        bool FontUnderline { get; set; }
+        bool Locked { get; set; }
+        bool MergeCells { get; set; }
+        bool WrapText { get; set; }
     }
 }

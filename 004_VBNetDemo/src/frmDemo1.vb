@@ -35,12 +35,12 @@ Public Class frmDemo1
             .Cell(0, 5).Text = "Button"
             .Cell(0, 6).Text = "HyperLink"
 
-            .Column(1).CellType = FlexCell.TypeConstants.TextBox
-            .Column(2).CellType = FlexCell.TypeConstants.ComboBox
-            .Column(3).CellType = FlexCell.TypeConstants.CheckBox
-            .Column(4).CellType = FlexCell.TypeConstants.Calendar
-            .Column(5).CellType = FlexCell.TypeConstants.Button
-            .Column(6).CellType = FlexCell.TypeConstants.HyperLink
+            .Column(1).CellType = FlexCell.TypeConstants.cellTextBox
+            .Column(2).CellType = FlexCell.TypeConstants.cellComboBox
+            .Column(3).CellType = FlexCell.TypeConstants.cellCheckBox
+            .Column(4).CellType = FlexCell.TypeConstants.cellCalendar
+            .Column(5).CellType = FlexCell.TypeConstants.cellButton
+            .Column(6).CellType = FlexCell.TypeConstants.cellHyperLink
 
             .Column(2).MaxLength = 4
             .Column(4).FormatString = "mm-dd-yyyy"

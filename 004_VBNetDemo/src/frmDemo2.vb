@@ -41,7 +41,7 @@ Public Class frmDemo2
 
         With AxGrid1.PageSetup
 
-            .PaperSize = PaperSizeConstants.flexPaperSizeA4
+            .PaperSize = PaperSizeConstants.cellPaperA4
             .LeftMargin = 2
             .TopMargin = 3
             .RightMargin = 2
@@ -49,12 +49,12 @@ Public Class frmDemo2
             .HeaderMargin = 2
             .FooterMargin = 2
             .Header = "FlexCell Studio"
-            .HeaderAlignment = HeaderFooterAlignmentConstants.flexAlignLeftMiddle
+            .HeaderAlignment = HeaderFooterAlignmentConstants.cellLeft
             .HeaderFont.Name = "Courier New"
             .HeaderFont.Size = 16
             .HeaderFont.Bold = True
             .Footer = "Page &P Of &N"
-            .FooterAlignment = HeaderFooterAlignmentConstants.flexAlignCenterMiddle
+            .FooterAlignment = HeaderFooterAlignmentConstants.cellCenter
             .FooterFont.Name = "Courier New"
             .FooterFont.Size = 8
 
@@ -84,7 +84,7 @@ Public Class frmDemo2
 
         With AxGrid1.PageSetup
 
-            .PaperSize = PaperSizeConstants.flexPaperSizeA4
+            .PaperSize = PaperSizeConstants.cellPaperA4
             .LeftMargin = 2
             .TopMargin = 3
             .RightMargin = 2
@@ -92,12 +92,12 @@ Public Class frmDemo2
             .HeaderMargin = 2
             .FooterMargin = 2
             .Header = "FlexCell Studio"
-            .HeaderAlignment = HeaderFooterAlignmentConstants.flexAlignLeftMiddle
+            .HeaderAlignment = HeaderFooterAlignmentConstants.cellLeft
             .HeaderFont.Name = "Courier New"
             .HeaderFont.Size = 16
             .HeaderFont.Bold = True
             .Footer = "Page &P Of &N"
-            .FooterAlignment = HeaderFooterAlignmentConstants.flexAlignCenterMiddle
+            .FooterAlignment = HeaderFooterAlignmentConstants.cellCenter
             .FooterFont.Name = "Courier New"
             .FooterFont.Size = 8
 
@@ -226,43 +226,43 @@ Public Class frmDemo2
         ' Clears all six edges, including the inside lines that the outer-border commands leave
         ' untouched.
         With AxGrid1.Selection
-            .Borders(EdgeConstants.flexEdgeLeft) = LineStyleConstants.flexLineStyleNone
-            .Borders(EdgeConstants.flexEdgeRight) = LineStyleConstants.flexLineStyleNone
-            .Borders(EdgeConstants.flexEdgeTop) = LineStyleConstants.flexLineStyleNone
-            .Borders(EdgeConstants.flexEdgeBottom) = LineStyleConstants.flexLineStyleNone
-            .Borders(EdgeConstants.flexEdgeInsideHorizontal) = LineStyleConstants.flexLineStyleNone
-            .Borders(EdgeConstants.flexEdgeInsideVertical) = LineStyleConstants.flexLineStyleNone
+            .set_Borders(EdgeConstants.cellEdgeLeft, LineStyleConstants.cellNone)
+            .set_Borders(EdgeConstants.cellEdgeRight, LineStyleConstants.cellNone)
+            .set_Borders(EdgeConstants.cellEdgeTop, LineStyleConstants.cellNone)
+            .set_Borders(EdgeConstants.cellEdgeBottom, LineStyleConstants.cellNone)
+            .set_Borders(EdgeConstants.cellInsideHorizontal, LineStyleConstants.cellNone)
+            .set_Borders(EdgeConstants.cellInsideVertical, LineStyleConstants.cellNone)
         End With
     End Sub
 
     Private Sub mnuSetBorder_Top_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_Top.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeTop) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellEdgeTop, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_Bottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_Bottom.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeBottom) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellEdgeBottom, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_Left_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_Left.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeLeft) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellEdgeLeft, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_Right_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_Right.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeRight) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellEdgeRight, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_InsideHorizontal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_InsideHorizontal.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeInsideHorizontal) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellInsideHorizontal, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_InsideVertical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_InsideVertical.Click
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeInsideVertical) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellInsideVertical, LineStyleConstants.cellThin)
     End Sub
 
     Private Sub mnuSetBorder_Inside_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_Inside.Click
         ' Sets both inside edges at once; outer edges are not touched.
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeInsideHorizontal) = LineStyleConstants.flexLineStyleSingle
-        AxGrid1.Selection.Borders(EdgeConstants.flexEdgeInsideVertical) = LineStyleConstants.flexLineStyleSingle
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellInsideHorizontal, LineStyleConstants.cellThin)
+        AxGrid1.Selection.set_Borders(EdgeConstants.cellInsideVertical, LineStyleConstants.cellThin)
     End Sub
 
     ''' <summary>
@@ -270,19 +270,19 @@ Public Class frmDemo2
     ''' </summary>
     Private Sub mnuSetBorder_OuterThin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_OuterThin.Click
         With AxGrid1.Selection
-            .Borders(EdgeConstants.flexEdgeLeft) = LineStyleConstants.flexLineStyleSingle
-            .Borders(EdgeConstants.flexEdgeRight) = LineStyleConstants.flexLineStyleSingle
-            .Borders(EdgeConstants.flexEdgeTop) = LineStyleConstants.flexLineStyleSingle
-            .Borders(EdgeConstants.flexEdgeBottom) = LineStyleConstants.flexLineStyleSingle
+            .set_Borders(EdgeConstants.cellEdgeLeft, LineStyleConstants.cellThin)
+            .set_Borders(EdgeConstants.cellEdgeRight, LineStyleConstants.cellThin)
+            .set_Borders(EdgeConstants.cellEdgeTop, LineStyleConstants.cellThin)
+            .set_Borders(EdgeConstants.cellEdgeBottom, LineStyleConstants.cellThin)
         End With
     End Sub
 
     Private Sub mnuSetBorder_OuterThick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetBorder_OuterThick.Click
         With AxGrid1.Selection
-            .Borders(EdgeConstants.flexEdgeLeft) = LineStyleConstants.flexLineStyleThick
-            .Borders(EdgeConstants.flexEdgeRight) = LineStyleConstants.flexLineStyleThick
-            .Borders(EdgeConstants.flexEdgeTop) = LineStyleConstants.flexLineStyleThick
-            .Borders(EdgeConstants.flexEdgeBottom) = LineStyleConstants.flexLineStyleThick
+            .set_Borders(EdgeConstants.cellEdgeLeft, LineStyleConstants.cellThick)
+            .set_Borders(EdgeConstants.cellEdgeRight, LineStyleConstants.cellThick)
+            .set_Borders(EdgeConstants.cellEdgeTop, LineStyleConstants.cellThick)
+            .set_Borders(EdgeConstants.cellEdgeBottom, LineStyleConstants.cellThick)
         End With
     End Sub
 
@@ -347,39 +347,39 @@ Public Class frmDemo2
     End Sub
 
     Private Sub mnuSetAlignment_LeftTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_LeftTop.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignLeftTop
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellLeftTop
     End Sub
 
     Private Sub mnuSetAlignment_LeftCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_LeftCenter.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignLeftCenter
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellLeftCenter
     End Sub
 
     Private Sub mnuSetAlignment_LeftBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_LeftBottom.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignLeftBottom
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellLeftBottom
     End Sub
 
     Private Sub mnuSetAlignment_CenterTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_CenterTop.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignCenterTop
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellCenterTop
     End Sub
 
     Private Sub mnuSetAlignment_CenterCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_CenterCenter.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignCenterCenter
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellCenterCenter
     End Sub
 
     Private Sub mnuSetAlignment_CenterBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_CenterBottom.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignCenterBottom
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellCenterBottom
     End Sub
 
     Private Sub mnuSetAlignment_RightTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_RightTop.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignRightTop
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellRightTop
     End Sub
 
     Private Sub mnuSetAlignment_RightCenter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_RightCenter.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignRightCenter
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellRightCenter
     End Sub
 
     Private Sub mnuSetAlignment_RightBottom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_RightBottom.Click
-        AxGrid1.Selection.Alignment = AlignmentConstants.flexAlignRightBottom
+        AxGrid1.Selection.Alignment = AlignmentConstants.cellRightBottom
     End Sub
 
     Private Sub mnuSetFontName_Arial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontName_Arial.Click
@@ -410,7 +410,7 @@ Public Class frmDemo2
         Dim f As New frmPageSetup
         ' The grid is handed over before ShowDialog, which blocks until the page setup dialog
         ' closes.
-        frmPageSetup.mGrid = AxGrid1
+        f.mGrid = AxGrid1
         f.ShowDialog()
     End Sub
 

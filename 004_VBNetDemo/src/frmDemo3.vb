@@ -17,7 +17,7 @@ Public Class frmDemo3
 		Dim r As Integer
 		AxGrid1.AutoRedraw = False
 		For r = Row1 To Row2
-			AxGrid1.RowHeight(r) = Height
+			AxGrid1.set_RowHeight(r, Height)
 		Next
 		AxGrid1.AutoRedraw = True
 		AxGrid1.CtlRefresh()
@@ -38,7 +38,7 @@ Public Class frmDemo3
 		AxGrid1.Rows = 22
 
 		'set first column and row hidden
-		AxGrid1.RowHeight(0) = 0
+		AxGrid1.set_RowHeight(0, 0)
 		AxGrid1.Column(0).Width = 0
 
 		'make whole rows selectable
@@ -55,12 +55,12 @@ Public Class frmDemo3
 
 		' Grid lines are now invisible, so only this range of columns 2 and 3 gets drawn borders.
 		With AxGrid1.Range(1, 2, AxGrid1.Rows - 1, 3)
-			.Borders(0) = 1
-			.Borders(1) = 1
-			.Borders(2) = 1
-			.Borders(3) = 1
-			.Borders(5) = 1
-			.Borders(4) = 1
+			.set_Borders(0, 1)
+			.set_Borders(1, 1)
+			.set_Borders(2, 1)
+			.set_Borders(3, 1)
+			.set_Borders(5, 1)
+			.set_Borders(4, 1)
 		End With
 
 		' LI points just past the last backslash, e.g. "C:\app\demo.exe" gives 7 and AppPath

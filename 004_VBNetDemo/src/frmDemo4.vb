@@ -160,15 +160,15 @@ Partial Class frmDemo4
             .Cell(0, 4).Text = "Null"
             .Cell(0, 5).Text = "Description"
 
-            .Column(1).CellType = FlexCell.TypeConstants.flexCellEdit
-            .Column(2).CellType = FlexCell.TypeConstants.flexCellComboList
-            .Column(3).CellType = FlexCell.TypeConstants.flexCellEdit
-            .Column(4).CellType = FlexCell.TypeConstants.flexCellCheckBox
-            .Column(5).CellType = FlexCell.TypeConstants.flexCellEdit
+            .Column(1).CellType = FlexCell.TypeConstants.cellTextBox
+            .Column(2).CellType = FlexCell.TypeConstants.cellComboBox
+            .Column(3).CellType = FlexCell.TypeConstants.cellTextBox
+            .Column(4).CellType = FlexCell.TypeConstants.cellCheckBox
+            .Column(5).CellType = FlexCell.TypeConstants.cellTextBox
 
-            .Column(1).Mask = FlexCell.MaskConstants.flexMaskAlphaNum
-            .Column(2).Mask = FlexCell.MaskConstants.flexMaskAlphaNum
-            .Column(3).Mask = FlexCell.MaskConstants.flexMaskNumber
+            .Column(1).Mask = FlexCell.MaskConstants.cellLetter
+            .Column(2).Mask = FlexCell.MaskConstants.cellLetter
+            .Column(3).Mask = FlexCell.MaskConstants.cellNumeric
             .Column(3).DecimalLength = 0
 
             .Column(1).MaxLength = 16

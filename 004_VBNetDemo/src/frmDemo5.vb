@@ -13,7 +13,7 @@ Public Class frmDemo5
 			'set grid dimensions
 			.Rows = 40
 			.Cols = 10
-			.RowHeight(1) = 30
+			.set_RowHeight(1, 30)
 			.Column(1).Width = 100
 			Dim iCol As Integer
 			For iCol = 2 To 7
@@ -50,20 +50,20 @@ Public Class frmDemo5
 			'Adding chart 1.
 			With .Range(6, 1, 15, 7)
 				.Merge()
-				.Borders(FlexCell.EdgeConstants.cEdgeLeft) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeTop) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeRight) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeBottom) = FlexCell.LineStyleConstants.cThin
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
 			End With
 			.AddChart(6, 1)
 			' The chart is anchored at the top-left cell of the merged, bordered block 6 to 15
 			' above.
 			With .Chart(6, 1)
-				.PlotBy = FlexCell.PlotTypeConstants.ccPlotBySeriesInColumns
+				.PlotBy = FlexCell.PlotTypeConstants.cellColumns
 				' Rows 2 to 4 and columns 1 to 7 hold the month labels, the two row captions and
 				' the 6 × 2 values, so all three charts read the same table.
 				.SetDataSource(2, 1, 4, 7)
-				.ChartType = FlexCell.ChartTypeConstants.cc3DGrouped
+				.ChartType = FlexCell.ChartTypeConstants.cell3DColumnClustered
 				.DisplayDataLabels = True
 				.ScaleFont = False
 			End With
@@ -71,29 +71,29 @@ Public Class frmDemo5
 			'Adding chart 2.
 			With .Range(17, 1, 26, 7)
 				.Merge()
-				.Borders(FlexCell.EdgeConstants.cEdgeLeft) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeTop) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeRight) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeBottom) = FlexCell.LineStyleConstants.cThin
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
 			End With
 			.AddChart(17, 1)
 			With .Chart(17, 1)
 				.SetDataSource(2, 1, 4, 7)
-				.ChartType = FlexCell.ChartTypeConstants.cc2DGrouped
+				.ChartType = FlexCell.ChartTypeConstants.cellColumnClustered
 				.ScaleFont = False
 			End With
 			'Adding chart 3.
 			With .Range(28, 1, 37, 7)
 				.Merge()
-				.Borders(FlexCell.EdgeConstants.cEdgeLeft) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeTop) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeRight) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeBottom) = FlexCell.LineStyleConstants.cThin
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
 			End With
 			.AddChart(28, 1)
 			With .Chart(28, 1)
 				.SetDataSource(2, 1, 4, 7)
-				.ChartType = FlexCell.ChartTypeConstants.cc2DLine
+				.ChartType = FlexCell.ChartTypeConstants.cellLine
 				.DisplayDataLabels = True
 				.ScaleFont = False
 			End With
@@ -101,19 +101,19 @@ Public Class frmDemo5
 			'set cell attributes
 			.Cell(1, 1).Font.Size = 11
 			.Range(1, 1, 1, 7).Merge()
-			.Range(1, 1, 2, 7).Alignment = FlexCell.AlignmentConstants.cCenterCenter
-			.Range(3, 1, 4, 1).Alignment = FlexCell.AlignmentConstants.cCenterCenter
-			.Range(3, 2, 4, 7).Alignment = FlexCell.AlignmentConstants.cRightCenter
+			.Range(1, 1, 2, 7).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+			.Range(3, 1, 4, 1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+			.Range(3, 2, 4, 7).Alignment = FlexCell.AlignmentConstants.cellRightCenter
 			.Range(2, 1, 2, 7).BackColor = CType(System.Drawing.ColorTranslator.ToOle(Color.Yellow), UInt32)
 
 			'set borders
 			With .Range(1, 1, 4, 7)
-				.Borders(FlexCell.EdgeConstants.cEdgeLeft) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeTop) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeRight) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeBottom) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeInsideHorizontal) = FlexCell.LineStyleConstants.cThin
-				.Borders(FlexCell.EdgeConstants.cEdgeInsideVertical) = FlexCell.LineStyleConstants.cThin
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, FlexCell.LineStyleConstants.cellThin)
+				.set_Borders(FlexCell.EdgeConstants.cellInsideVertical, FlexCell.LineStyleConstants.cellThin)
 			End With
 
 			Dim iRow As Integer
@@ -152,7 +152,7 @@ Public Class frmDemo5
 
 	Private Sub mnuPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPageSetup.Click
 		Dim fPageSetup As New frmPageSetup
-		frmPageSetup.mGrid = AxGrid1
+		fPageSetup.mGrid = AxGrid1
 		fPageSetup.ShowDialog()
 	End Sub
 

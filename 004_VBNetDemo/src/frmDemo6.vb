@@ -24,14 +24,14 @@ Public Class frmDemo6
 
 
         AxGrid1.Cols = 4
-        AxGrid1.ReadOnlyFocusRect = FlexCell.FocusrectConstants.perDisabled
+        AxGrid1.ReadOnlyFocusRect = FlexCell.FocusrectConstants.Solid
         AxGrid1.DisplayRowIndex = True
         AxGrid1.GridColor = System.Drawing.Color.White
         AxGrid1.PageSetup.CenterHorizontally = True
         AxGrid1.PageSetup.LeftMargin = 1
         AxGrid1.PageSetup.RightMargin = 1
-        AxGrid1.RowHeight(1) = 50
-        AxGrid1.RowHeight(3) = 160
+        AxGrid1.set_RowHeight(1, 50)
+        AxGrid1.set_RowHeight(3, 160)
         AxGrid1.Column(1).Width = 140
         AxGrid1.Column(2).Width = 20
         AxGrid1.Column(3).Width = 450
@@ -43,7 +43,7 @@ Public Class frmDemo6
 
         With AxGrid1.Cell(1, 1)
             .Text = "A grid with excellent picture and text"
-            .Alignment = FlexCell.AlignmentConstants.perCenterCenter
+            .Alignment = FlexCell.AlignmentConstants.cellCenterCenter
             .Font.Size = 16
             .Font.Bold = True
         End With
@@ -76,7 +76,7 @@ Public Class frmDemo6
 
         With AxGrid1.Cell(3, 3)
             .WrapText = True
-            .Alignment = FlexCell.AlignmentConstants.perLeftCenter
+            .Alignment = FlexCell.AlignmentConstants.cellLeftCenter
 
             .Text = "    Since V2.18, FlexCell Grid Control provides image cell. Using this new feature, you can create a grid with excellent picture and text easily." + vbCrLf + vbCrLf + _
            "    The alignment of the image in a cell can be changed by setting Alignment Property of the cell. If the horizontal alignment type of the cell is General, the image will zoom automatically according to the cell width to fill up the cell horizontally. If the vertical alignment type of the cell is General, the image will zoom automatically according to the cell height to fill up the cell vertically." + vbCrLf + vbCrLf + _
@@ -141,15 +141,15 @@ Public Class frmDemo6
 
         ' Column 2 holds only the property or method icons, so they are centred in its 20-wide
         ' cells.
-        AxGrid1.Range(7, 2, 15, 2).Alignment = FlexCell.AlignmentConstants.perCenterCenter
+        AxGrid1.Range(7, 2, 15, 2).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
 
         With AxGrid1.Range(6, 1, 15, 3)
-            .Borders(FlexCell.EdgeConstants.perEdgeLeft) = FlexCell.LineStyleConstants.perThin
-            .Borders(FlexCell.EdgeConstants.perEdgeTop) = FlexCell.LineStyleConstants.perThin
-            .Borders(FlexCell.EdgeConstants.perEdgeRight) = FlexCell.LineStyleConstants.perThin
+            .set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, FlexCell.LineStyleConstants.cellThin)
+            .set_Borders(FlexCell.EdgeConstants.cellEdgeTop, FlexCell.LineStyleConstants.cellThin)
+            .set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
         End With
 
-        AxGrid1.Range(6, 1, 15, 1).Borders(FlexCell.EdgeConstants.perEdgeBottom) = FlexCell.LineStyleConstants.perThin
+        AxGrid1.Range(6, 1, 15, 1).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
 
         AxGrid1.ReadOnly = True
         AxGrid1.AutoRedraw = True

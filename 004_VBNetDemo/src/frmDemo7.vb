@@ -25,16 +25,16 @@ Public Class frmDemo7
 			.AllowUserSort = True
 			.AllowUserResizing = False
 			.DisplayFocusRect = False
-            .SelectionMode = FlexCell.SelectionModeContrants.perRangeSelect
+            .SelectionMode = FlexCell.SelectionModeContrants.cellSelectionFree
 
 			' Column 0 is the narrow index column, and columns 1 to 5 hold the data.
 			.Cols = 6
 
-			.Column(1).UserSortIndicator = FlexCell.SortIndicatorConstants.perSortAscending
-			.Column(2).UserSortIndicator = FlexCell.SortIndicatorConstants.perSortAscending
-			.Column(3).UserSortIndicator = FlexCell.SortIndicatorConstants.perSortAscending
-			.Column(4).UserSortIndicator = FlexCell.SortIndicatorConstants.perSortAscending
-			.Column(5).UserSortIndicator = FlexCell.SortIndicatorConstants.perSortDescending
+			.Column(1).UserSortIndicator = FlexCell.SortIndicatorConstants.cellSortIndicatorAscending
+			.Column(2).UserSortIndicator = FlexCell.SortIndicatorConstants.cellSortIndicatorAscending
+			.Column(3).UserSortIndicator = FlexCell.SortIndicatorConstants.cellSortIndicatorAscending
+			.Column(4).UserSortIndicator = FlexCell.SortIndicatorConstants.cellSortIndicatorAscending
+			.Column(5).UserSortIndicator = FlexCell.SortIndicatorConstants.cellSortIndicatorDescending
 
 			.Column(0).Width = 18
 			.Column(1).Width = 200
@@ -43,13 +43,13 @@ Public Class frmDemo7
 			.Column(4).Width = 75
 			.Column(5).Width = 75
 
-			.Column(3).Alignment = FlexCell.AlignmentConstants.perRightCenter
-			.Column(4).Alignment = FlexCell.AlignmentConstants.perRightCenter
-			.Column(5).Alignment = FlexCell.AlignmentConstants.perRightCenter
+			.Column(3).Alignment = FlexCell.AlignmentConstants.cellRightCenter
+			.Column(4).Alignment = FlexCell.AlignmentConstants.cellRightCenter
+			.Column(5).Alignment = FlexCell.AlignmentConstants.cellRightCenter
 
-            .Column(3).Mask = FlexCell.MaskConstants.perCurrencyMask
-			.Column(4).Mask = FlexCell.MaskConstants.perCurrencyMask
-			.Column(5).Mask = FlexCell.MaskConstants.perCurrencyMask
+            .Column(3).Mask = FlexCell.MaskConstants.cellValue
+			.Column(4).Mask = FlexCell.MaskConstants.cellValue
+			.Column(5).Mask = FlexCell.MaskConstants.cellValue
 
 			' Two decimals for price and amount; quantity keeps the grid's default.
 			.Column(3).DecimalLength = 2
@@ -60,9 +60,9 @@ Public Class frmDemo7
 			.Column(2).Locked = True
 			.Column(5).Locked = True
 
-			.Cell(0, 3).Alignment = FlexCell.AlignmentConstants.perCenterCenter
-			.Cell(0, 4).Alignment = FlexCell.AlignmentConstants.perCenterCenter
-			.Cell(0, 5).Alignment = FlexCell.AlignmentConstants.perCenterCenter
+			.Cell(0, 3).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+			.Cell(0, 4).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+			.Cell(0, 5).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
 
 			.Cell(0, 1).Text = "Component Name"
 			.Cell(0, 2).Text = "Company"
