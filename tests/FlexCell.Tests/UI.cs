@@ -1,0 +1,70 @@
+using System;
+using System.Reflection;
+using System.Windows.Forms;
+using Xunit;
+
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
+namespace FlexCell.Tests
+{
+    /// <summary>Drives the demo forms as a user does: handlers, menu clicks and grid events.</summary>
+    internal static class UI
+    {
+        /// <summary>Reads a form's private field, such as its axGrid1 or a menu item.</summary>
+        public static T Field<T>(object owner, string name)
+        {
+            return (T)owner.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).GetValue(owner);
+        }
+
+        public static void Click(object form, string menuItem) { Field<MenuItem>(form, menuItem).PerformClick(); }
+
+        /// <summary>Shows the form, as Show() does, so that its Load handler runs.</summary>
+        public static T Open<T>() where T : Form, new()
+        {
+            T form = new T();
+            form.Show();
+            Application.DoEvents();
+            return form;
+        }
+
+        /// <summary>The __Grid sink that AxGrid advised: a call on it is what the control makes on a user's action.</summary>
+        public static __Grid Sink(AxFlexCell.AxGrid grid)
+        {
+            return Field<__Grid>(grid, "eventMulticaster");
+        }
+
+        /// <summary>
+        /// Runs an action while a timer closes every modal window (message box or dialog) it opens,
+        /// answering with the given button; returns the texts of the windows that were closed.
+        /// </summary>
+        public static System.Collections.Generic.List<string> Answering(DialogResult answer, Action action)
+        {
+            System.Collections.Generic.List<string> seen = new System.Collections.Generic.List<string>();
+            Form[] before = new Form[Application.OpenForms.Count];
+            for (int i = 0; i < before.Length; i++) before[i] = Application.OpenForms[i];
+            Timer timer = new Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                foreach (Form f in Application.OpenForms)
+                    if (f.Modal && Array.IndexOf(before, f) < 0)
+                    {
+                        seen.Add(f.Text + "|" + Texts(f));
+                        f.DialogResult = answer;
+                        f.Close();
+                        break;
+                    }
+            };
+            timer.Start();
+            try { action(); }
+            finally { timer.Stop(); timer.Dispose(); }
+            return seen;
+        }
+
+        private static string Texts(Control c)
+        {
+            string s = c.Text;
+            foreach (Control child in c.Controls) s += " " + Texts(child);
+            return s;
+        }
+    }
+}

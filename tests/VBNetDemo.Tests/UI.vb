@@ -1,0 +1,73 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the Visual Basic demo's forms as a user does: menu clicks, handlers and grid events.
+''' </summary>
+Friend Module UI
+    ''' <summary>Reads a form's field, such as its AxGrid1 or a menu item.</summary>
+    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim info As FieldInfo = owner.GetType().GetField(name, flags)
+        If info IsNot Nothing Then Return CType(info.GetValue(owner), T)
+        ' WithEvents fields are properties over a field named with a leading underscore.
+        Return CType(owner.GetType().GetField("_" & name, flags).GetValue(owner), T)
+    End Function
+
+    Public Sub ClickMenu(ByVal form As Object, ByVal menuItem As String)
+        Field(Of MenuItem)(form, menuItem).PerformClick()
+    End Sub
+
+    ''' <summary>Shows the form so that its Load handler runs.</summary>
+    Public Function Open(Of T As {Form, New})() As T
+        Dim form As New T()
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>The __Grid sink that AxGrid advised: a call on it is what the control makes on a user's action.</summary>
+    Public Function Sink(ByVal grid As AxFlexCell.AxGrid) As FlexCell.__Grid
+        Return Field(Of FlexCell.__Grid)(grid, "eventMulticaster")
+    End Function
+
+    ''' <summary>
+    ''' Runs an action while a timer closes every modal window (MsgBox, InputBox, dialog) that it
+    ''' opens, answering with the given result; returns the texts of the windows it closed.
+    ''' </summary>
+    Public Function Answering(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim before As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            before.Add(f)
+        Next
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub(s, e)
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal AndAlso Not before.Contains(f) Then
+                                           seen.Add(f.Text & "|" & Texts(f))
+                                           f.DialogResult = answer
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Function Texts(ByVal c As Control) As String
+        Dim s As String = c.Text
+        For Each child As Control In c.Controls
+            s &= " " & Texts(child)
+        Next
+        Return s
+    End Function
+End Module
