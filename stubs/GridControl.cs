@@ -28,6 +28,9 @@ namespace FlexCellStub
         internal uint backColor1 = 0xFFFFFF, backColor2 = 0xFFFFFF, backColorBkg = 0x808080, backColorFixed = 0xC8D0D4,
             backColorFixedSel = 0xB4BEC2, backColorScrollBar = 0xC8D0D4, cellBorderColor = 0, gridColor = 0xC0C0C0;
 
+        /// <summary>The size of a new sheet: the demos that set no size fill up to row 15.</summary>
+        internal const int DefaultRows = 21, DefaultCols = 6;
+
         private readonly GridConnectionPoint connectionPoint;
         private readonly __Grid_Event eventProvider;
 
@@ -38,7 +41,7 @@ namespace FlexCellStub
             // ComEventInterface attribute carries FlexCell.Grid's events through Advise/Unadvise.
             ComEventInterfaceAttribute attribute = (ComEventInterfaceAttribute)Attribute.GetCustomAttribute(typeof(__Grid_Event), typeof(ComEventInterfaceAttribute));
             eventProvider = (__Grid_Event)Activator.CreateInstance(attribute.EventProvider, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.NonPublic, null, new object[] { this }, null);
-            Resize(2, 2);
+            Resize(DefaultRows, DefaultCols);
             InitView();
         }
 
@@ -196,7 +199,7 @@ namespace FlexCellStub
 
         /// <summary>
         /// Sorts the rows below the fixed row by one column; numbers compare as numbers, before
-        /// texts.
+        /// texts, and rows with an empty key stay last.
         /// </summary>
         internal void SortRows(int col, bool ascending)
         {
@@ -205,6 +208,8 @@ namespace FlexCellStub
             List<RowData> sorted = new List<RowData>(body);
             Comparison<RowData> compare = (a, b) =>
             {
+                bool aEmpty = a.Cells[col].Text.Trim().Length == 0, bEmpty = b.Cells[col].Text.Trim().Length == 0;
+                if (aEmpty || bEmpty) return aEmpty.CompareTo(bEmpty);
                 int result = CompareTexts(a.Cells[col].Text, b.Cells[col].Text);
                 return ascending ? result : -result;
             };
@@ -310,7 +315,7 @@ namespace FlexCellStub
             pageSetup = new PageSetupData();
             activeRow = activeCol = 1;
             selection = new Block(1, 1, 1, 1);
-            Resize(11, 6);
+            Resize(DefaultRows, DefaultCols);
             return true;
         }
 

@@ -60,9 +60,12 @@ namespace FlexCell.Tests
             return seen;
         }
 
+        /// <summary>A window's texts; Mono's message box draws its message from a field of its own.</summary>
         private static string Texts(Control c)
         {
             string s = c.Text;
+            foreach (FieldInfo f in c.GetType().GetFields(BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly))
+                if (f.FieldType == typeof(string)) s += " " + f.GetValue(c);
             foreach (Control child in c.Controls) s += " " + Texts(child);
             return s;
         }
