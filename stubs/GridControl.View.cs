@@ -14,6 +14,7 @@ namespace FlexCellStub
         internal HScrollBar hScroll;
         internal VScrollBar vScroll;
         private ScrollBarsConstants scrollBars = ScrollBarsConstants.cellScrollBarBoth;
+        private bool refreshing;
 
         private void InitView()
         {
@@ -173,7 +174,7 @@ namespace FlexCellStub
 
         protected override void OnPaint(PaintEventArgs e)
         {
-            if (!autoRedraw) return;
+            if (!autoRedraw && !refreshing) return;
             Graphics g = e.Graphics;
             Rectangle area = CellArea;
             using (SolidBrush bkg = new SolidBrush(Color(backColorBkg))) g.FillRectangle(bkg, ClientRectangle);

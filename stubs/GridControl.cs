@@ -298,11 +298,13 @@ namespace FlexCellStub
 
         public void InsertRow(int StartRow, int Count) { InsertRows(StartRow, Count); }
 
+        /// <summary>Repaints now, even while AutoRedraw is off.</summary>
         void _Grid.Refresh()
         {
             UpdateScrollBars();
-            Invalidate();
-            Update();
+            refreshing = true;
+            try { Invalidate(); Update(); }
+            finally { refreshing = false; }
         }
 
         public void RefreshCell(int Row, int Col) { Changed(); }
