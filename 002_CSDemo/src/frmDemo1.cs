@@ -114,6 +114,7 @@ namespace CSDemo
 			this.Text = "Demo1";
 			this.Resize += new System.EventHandler(this.frmDemo1_Resize);
 			this.Load += new System.EventHandler(this.frmDemo1_Load);
+			this.Load += new System.EventHandler(this.frmDemo1_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

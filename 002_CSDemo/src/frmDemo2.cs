@@ -694,6 +694,7 @@ namespace CSDemo
 			this.Text = "Demo2";
 			this.Resize += new System.EventHandler(this.frmDemo2_Resize);
 			this.Load += new System.EventHandler(this.frmDemo2_Load);
+			this.Load += new System.EventHandler(this.frmDemo2_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

@@ -107,6 +107,7 @@ namespace CSDemo
 			this.Text = "Demo3";
 			this.Resize += new System.EventHandler(this.frmDemo3_Resize);
 			this.Load += new System.EventHandler(this.frmDemo3_Load);
+			this.Load += new System.EventHandler(this.frmDemo3_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

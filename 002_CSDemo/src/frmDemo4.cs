@@ -91,6 +91,7 @@ namespace CSDemo
 			this.Text = "Demo4";
 			this.Resize += new System.EventHandler(this.frmDemo4_Resize);
 			this.Load += new System.EventHandler(this.frmDemo4_Load);
+			this.Load += new System.EventHandler(this.frmDemo4_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

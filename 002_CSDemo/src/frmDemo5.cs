@@ -125,6 +125,7 @@ namespace CSDemo
 			this.WindowState = System.Windows.Forms.FormWindowState.Maximized;
 			this.Resize += new System.EventHandler(this.frmDemo5_Resize);
 			this.Load += new System.EventHandler(this.frmDemo5_Load);
+			this.Load += new System.EventHandler(this.frmDemo5_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

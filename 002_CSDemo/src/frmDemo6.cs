@@ -104,6 +104,7 @@ namespace CSDemo
 			this.WindowState = System.Windows.Forms.FormWindowState.Maximized;
 			this.Resize += new System.EventHandler(this.frmDemo6_Resize);
 			this.Load += new System.EventHandler(this.frmDemo6_Load);
+			this.Load += new System.EventHandler(this.frmDemo6_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 

@@ -87,6 +87,7 @@ namespace CSDemo
 			this.Text = "Demo7";
 			this.Resize += new System.EventHandler(this.frmDemo7_Resize);
 			this.Load += new System.EventHandler(this.frmDemo7_Load);
+			this.Load += new System.EventHandler(this.frmDemo7_Resize);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 
