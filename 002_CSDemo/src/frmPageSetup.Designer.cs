@@ -381,7 +381,7 @@ namespace CSDemo
             // 
             this.btnSetHeaderFont.Location = new System.Drawing.Point(210, 40);
             this.btnSetHeaderFont.Name = "btnSetHeaderFont";
-            this.btnSetHeaderFont.Size = new System.Drawing.Size(100, 20);
+            this.btnSetHeaderFont.Size = new System.Drawing.Size(100, 24);
             this.btnSetHeaderFont.Text = "Font...";
             this.btnSetHeaderFont.Click += new System.EventHandler(this.btnSetHeaderFont_Click);
             // 
@@ -418,7 +418,7 @@ namespace CSDemo
             // 
             this.btnSetFooterFont.Location = new System.Drawing.Point(210, 120);
             this.btnSetFooterFont.Name = "btnSetFooterFont";
-            this.btnSetFooterFont.Size = new System.Drawing.Size(100, 20);
+            this.btnSetFooterFont.Size = new System.Drawing.Size(100, 24);
             this.btnSetFooterFont.Text = "Font...";
             this.btnSetFooterFont.Click += new System.EventHandler(this.btnSetFooterFont_Click);
             // 
@@ -426,7 +426,7 @@ namespace CSDemo
             // 
             this.btnOK.Location = new System.Drawing.Point(240, 256);
             this.btnOK.Name = "btnOK";
-            this.btnOK.Size = new System.Drawing.Size(80, 20);
+            this.btnOK.Size = new System.Drawing.Size(80, 24);
             this.btnOK.Text = "OK";
             this.btnOK.Click += new System.EventHandler(this.btnOK_Click);
             // 
@@ -434,7 +434,7 @@ namespace CSDemo
             // 
             this.btnCancel.Location = new System.Drawing.Point(328, 256);
             this.btnCancel.Name = "btnCancel";
-            this.btnCancel.Size = new System.Drawing.Size(80, 20);
+            this.btnCancel.Size = new System.Drawing.Size(80, 24);
             this.btnCancel.Text = "Cancel";
             this.btnCancel.Click += new System.EventHandler(this.btnCancel_Click);
             // 
