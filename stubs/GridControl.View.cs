@@ -254,7 +254,7 @@ namespace FlexCellStub
                         break;
                     case TypeConstants.cellButton:
                         ControlPaint.DrawButton(g, inner, ButtonState.Normal);
-                        TextRenderer.DrawText(g, text, font, inner, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+                        TextRenderer.DrawText(g, text, font, inner, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
                         break;
                     default:
                         DrawText(g, text, font, type == TypeConstants.cellHyperLink ? System.Drawing.Color.Blue : fore, inner, alignment, cell.WrapText);
@@ -270,7 +270,7 @@ namespace FlexCellStub
             if (isFixed && row == 0 && col > 0 && AllowUserSort)
                 DrawSortIndicator(g, bounds, cols[col].UserSortIndicator);
 
-            DrawBorders(g, cell, bounds);
+            DrawBorders(g, BorderCell(row, col), bounds);
 
             if (!isFixed && row == activeRow && col == activeCol && DisplayFocusRect)
                 using (Pen focus = new Pen(SystemColors.WindowText) { DashStyle = DashStyle.Dot })
@@ -310,6 +310,21 @@ namespace FlexCellStub
                 ? new[] { new Point(x, y + 3), new Point(x + 8, y + 3), new Point(x + 4, y - 3) }
                 : new[] { new Point(x, y - 3), new Point(x + 8, y - 3), new Point(x + 4, y + 3) };
             g.FillPolygon(Brushes.DimGray, triangle);
+        }
+
+        /// <summary>
+        /// The borders a cell shows: a merged block takes its right and bottom edges from the cells
+        /// on those sides.
+        /// </summary>
+        internal CellData BorderCell(int row, int col)
+        {
+            CellData cell = rows[row].Cells[col];
+            Block? m = MergeAt(row, col);
+            if (!m.HasValue) return cell;
+            CellData shown = cell.Clone();
+            shown.Borders[1] = rows[row].Cells[m.Value.Col2].Borders[1];
+            shown.Borders[3] = rows[m.Value.Row2].Cells[col].Borders[3];
+            return shown;
         }
 
         private void DrawBorders(Graphics g, CellData cell, Rectangle b)
