@@ -36,8 +36,9 @@ namespace FlexCell.Tests
         /// <summary>
         /// Runs an action while a timer closes every modal window (message box or dialog) it opens,
         /// answering with the given button; returns the texts of the windows that were closed.
+        /// A given enter action gets each window first, to fill it in as the user does.
         /// </summary>
-        public static System.Collections.Generic.List<string> Answering(DialogResult answer, Action action)
+        public static System.Collections.Generic.List<string> Answering(DialogResult answer, Action action, Action<Form> enter = null)
         {
             System.Collections.Generic.List<string> seen = new System.Collections.Generic.List<string>();
             Form[] before = new Form[Application.OpenForms.Count];
@@ -49,6 +50,7 @@ namespace FlexCell.Tests
                     if (f.Modal && Array.IndexOf(before, f) < 0)
                     {
                         seen.Add(f.Text + "|" + Texts(f));
+                        if (enter != null) enter(f);
                         f.DialogResult = answer;
                         f.Close();
                         break;
