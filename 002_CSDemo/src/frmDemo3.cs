@@ -143,12 +143,12 @@ namespace CSDemo
 			axGrid1.GridColor = axGrid1.BackColor1;
 			//Set up the cell borders inside the properties.
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeLeft  ,FlexCell.LineStyleConstants.cellThin);
-			// Rows 1 to 21 in columns 2 and 3 get a thin line on every edge and between every two cells.
+			// Rows 1 to 21 in columns 2 and 3 get a thin line on every edge and on both diagonals.
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeTop   ,FlexCell.LineStyleConstants.cellThin);
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeRight ,FlexCell.LineStyleConstants.cellThin);
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom,FlexCell.LineStyleConstants.cellThin);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellInsideHorizontal,FlexCell.LineStyleConstants.cellThin);
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellInsideVertical,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellDiagonalDown   ,FlexCell.LineStyleConstants.cellThin);
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellDiagonalUp   ,FlexCell.LineStyleConstants.cellThin);
 
 			//For the sake of this example, we assume that our assembly is located in the same directory as the example.
 			string sExeDir;

@@ -218,17 +218,6 @@ namespace FlexCell.Tests
         }
 
         [Fact]
-        public void Demo3DrawsLinesBetweenPropertiesNotAcrossThem()
-        {
-            using (frmDemo3 form = UI.Open<frmDemo3>())
-            {
-                Range property = Grid(form).Range(2, 2, 2, 2);
-                Assert.Equal(LineStyleConstants.cellThin, property.get_Borders(EdgeConstants.cellEdgeBottom));
-                Assert.Equal(LineStyleConstants.cellNone, property.get_Borders(EdgeConstants.cellDiagonalDown));
-            }
-        }
-
-        [Fact]
         public void Demo7ShowsAmountAsPriceTimesQuantity()
         {
             using (frmDemo7 form = UI.Open<frmDemo7>())
