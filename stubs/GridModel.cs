@@ -66,7 +66,7 @@ namespace FlexCellStub
         public SortIndicatorConstants UserSortIndicator = SortIndicatorConstants.cellSortIndicatorNone;
         public List<string> ComboList = new List<string>();
         public FontData ComboFont = new FontData();
-        public bool ComboLocked = true;
+        public bool ComboLocked;
 
         public ColumnData Clone()
         {

@@ -34,6 +34,35 @@ namespace FlexCell.Tests
         }
 
         /// <summary>
+        /// Calls the grid window's own handler (OnMouseDown, OnKeyPress, ...), as Windows Forms does
+        /// on the user's action.
+        /// </summary>
+        public static void Raise(AxFlexCell.AxGrid grid, string handler, EventArgs e)
+        {
+            Control window = grid.Controls[0];
+            window.GetType().GetMethod(handler, BindingFlags.Instance | BindingFlags.NonPublic, null, new[] { e.GetType() }, null).Invoke(window, new object[] { e });
+            Application.DoEvents();
+        }
+
+        /// <summary>A left click near the left edge of a cell of the unscrolled grid.</summary>
+        public static void ClickCell(AxFlexCell.AxGrid grid, int row, int col)
+        {
+            int x = 4, y = grid.get_RowHeight(row) / 2;
+            for (int c = 0; c < col; c++) x += grid.Column(c).Width;
+            for (int r = 0; r < row; r++) y += grid.get_RowHeight(r);
+            MouseEventArgs e = new MouseEventArgs(MouseButtons.Left, 1, x, y, 0);
+            Raise(grid, "OnMouseDown", e);
+            Raise(grid, "OnMouseUp", e);
+        }
+
+        /// <summary>Types the text into the grid, then presses the given keys.</summary>
+        public static void Type(AxFlexCell.AxGrid grid, string text, params Keys[] keys)
+        {
+            foreach (char ch in text) Raise(grid, "OnKeyPress", new KeyPressEventArgs(ch));
+            foreach (Keys key in keys) Raise(grid, "OnKeyDown", new KeyEventArgs(key));
+        }
+
+        /// <summary>
         /// Runs an action while a timer closes every modal window (message box or dialog) it opens,
         /// answering with the given button; returns the texts of the windows that were closed.
         /// </summary>
