@@ -237,7 +237,7 @@ namespace FlexCellStub
                 using (System.Drawing.Font font = PrintFont(cell.Font ?? defaultFont, type == TypeConstants.cellHyperLink ? FontStyle.Underline : FontStyle.Regular))
                     DrawText(g, text, font, fore, inner, alignment, cell.WrapText);
             }
-            DrawBorders(g, cell, bounds);
+            DrawBorders(g, BorderCell(row, col), bounds);
         }
 
         /// <summary>Header (top, v = 1) or footer (bottom, v = 3) text, left, centred or right.</summary>
