@@ -204,13 +204,15 @@ namespace FlexCellStub
         internal void SortRows(int col, bool ascending)
         {
             if (rows.Count < 3 || col < 0 || col >= cols.Count) return;
-            List<RowData> body = rows.GetRange(1, rows.Count - 1);
-            List<RowData> sorted = new List<RowData>(body);
+            // The key is the text the grid shows, so a column that GetCellText computes sorts too.
+            Dictionary<RowData, string> keys = new Dictionary<RowData, string>();
+            for (int r = 1; r < rows.Count; r++) keys[rows[r]] = DisplayText(r, col);
+            List<RowData> sorted = rows.GetRange(1, rows.Count - 1);
             Comparison<RowData> compare = (a, b) =>
             {
-                bool aEmpty = a.Cells[col].Text.Trim().Length == 0, bEmpty = b.Cells[col].Text.Trim().Length == 0;
+                bool aEmpty = keys[a].Trim().Length == 0, bEmpty = keys[b].Trim().Length == 0;
                 if (aEmpty || bEmpty) return aEmpty.CompareTo(bEmpty);
-                int result = CompareTexts(a.Cells[col].Text, b.Cells[col].Text);
+                int result = CompareTexts(keys[a], keys[b]);
                 return ascending ? result : -result;
             };
             // A stable sort keeps rows with equal keys in their order.

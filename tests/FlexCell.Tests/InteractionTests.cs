@@ -1,3 +1,4 @@
+using System.Linq;
 using System.Windows.Forms;
 using AxFlexCell;
 using CSDemo;
@@ -112,6 +113,15 @@ namespace FlexCell.Tests
                 UI.ClickCell(grid, 0, 2);
                 UI.Sink(grid).GetCellText(1, 5, ref amount, ref changed);
                 Assert.Equal("320", amount);
+                // Amount starts descending and sorts by the computed text.
+                UI.ClickCell(grid, 0, 5);
+                double[] amounts = new double[8];
+                for (int r = 1; r <= 8; r++)
+                {
+                    UI.Sink(grid).GetCellText(r, 5, ref amount, ref changed);
+                    amounts[r - 1] = double.Parse(amount);
+                }
+                Assert.Equal(amounts.OrderByDescending(a => a), amounts);
             }
         }
     }
