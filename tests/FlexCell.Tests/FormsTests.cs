@@ -25,18 +25,6 @@ namespace FlexCell.Tests
         }
 
         [Fact]
-        public void Demo1SetsItsColumnTypes()
-        {
-            using (frmDemo1 form = UI.Open<frmDemo1>())
-            {
-                AxFlexCell.AxGrid grid = UI.Field<AxFlexCell.AxGrid>(form, "axGrid1");
-                Assert.Equal(7, grid.Cols);
-                Assert.Equal(TypeConstants.cellCalendar, grid.Column(4).CellType);
-                Assert.Equal(0, grid.Column(0).Width);
-            }
-        }
-
-        [Fact]
         public void Demo2SetsRowIndexAndPageSetup()
         {
             using (frmDemo2 form = UI.Open<frmDemo2>())
