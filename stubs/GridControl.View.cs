@@ -254,7 +254,7 @@ namespace FlexCellStub
                         break;
                     case TypeConstants.cellButton:
                         ControlPaint.DrawButton(g, inner, ButtonState.Normal);
-                        TextRenderer.DrawText(g, text, font, inner, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+                        TextRenderer.DrawText(g, text, font, inner, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
                         break;
                     default:
                         DrawText(g, text, font, type == TypeConstants.cellHyperLink ? System.Drawing.Color.Blue : fore, inner, alignment, cell.WrapText);

@@ -21,10 +21,19 @@ Friend Module UI
 
     ''' <summary>Shows the form so that its Load handler runs.</summary>
     Public Function Open(Of T As {Form, New})() As T
-        Dim form As New T()
+        Return CType(Open(GetType(T)), T)
+    End Function
+
+    Public Function Open(ByVal formType As Type) As Form
+        Dim form As Form = CType(Activator.CreateInstance(formType), Form)
         form.Show()
         Application.DoEvents()
         Return form
+    End Function
+
+    ''' <summary>The window opened last, such as the demo that a main menu item shows.</summary>
+    Public Function Last() As Form
+        Return Application.OpenForms(Application.OpenForms.Count - 1)
     End Function
 
     ''' <summary>The __Grid sink that AxGrid advised: a call on it is what the control makes on a user's action.</summary>
@@ -34,9 +43,10 @@ Friend Module UI
 
     ''' <summary>
     ''' Runs an action while a timer closes every modal window (MsgBox, InputBox, dialog) that it
-    ''' opens, answering with the given result; returns the texts of the windows it closed.
+    ''' opens, answering with the given result; returns the texts of the windows it closed. A fill,
+    ''' when given, gets each window first, to type an answer or set its controls.
     ''' </summary>
-    Public Function Answering(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
+    Public Function Answering(ByVal answer As DialogResult, ByVal action As Action, Optional ByVal fill As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim before As New List(Of Form)
         For Each f As Form In Application.OpenForms
@@ -47,6 +57,7 @@ Friend Module UI
                                    For Each f As Form In Application.OpenForms
                                        If f.Modal AndAlso Not before.Contains(f) Then
                                            seen.Add(f.Text & "|" & Texts(f))
+                                           If fill IsNot Nothing Then fill(f)
                                            f.DialogResult = answer
                                            f.Close()
                                            Exit For
@@ -63,8 +74,21 @@ Friend Module UI
         Return seen
     End Function
 
+    ''' <summary>Fills the window's text box, as a user answers an InputBox.</summary>
+    Public Function Typing(ByVal text As String) As Action(Of Form)
+        Return Sub(form)
+                   For Each c As Control In form.Controls
+                       If TypeOf c Is TextBox Then c.Text = text
+                   Next
+               End Sub
+    End Function
+
+    ''' <summary>A window's texts; Mono's message box draws its message from a field of its own.</summary>
     Private Function Texts(ByVal c As Control) As String
         Dim s As String = c.Text
+        For Each f As FieldInfo In c.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+            If f.FieldType Is GetType(String) Then s &= " " & CStr(f.GetValue(c))
+        Next
         For Each child As Control In c.Controls
             s &= " " & Texts(child)
         Next
