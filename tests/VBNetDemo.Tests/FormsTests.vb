@@ -176,7 +176,10 @@ Public Class FormsTests
         End Using
     End Sub
 
-    ''' <summary>The amount is worked out from the row it is drawn in, after an edit and after a sort.</summary>
+    ''' <summary>
+    ''' The amount is worked out from the row it is drawn in, after an edit and after a header click sorts
+    ''' the rows; a click on Amount's header sorts by the amounts shown, largest first.
+    ''' </summary>
     <Fact>
     Public Sub Demo7ComputesEachAmountFromItsRow()
         Using form As frmDemo7 = UI.Open(Of frmDemo7)()
@@ -189,8 +192,10 @@ Public Class FormsTests
             g.Cell(3, 4).Text = "3"
             UI.Sink(g).CellChange(3, 4)
             Assert.Equal("1167", amount(3))
-            g.Column(3).Sort(FlexCell.SortConstants.cellAscending)
+            UI.ClickCell(g, 0, 3)
             Assert.Equal(New String() {"291", "1167"}, New String() {amount(2), amount(5)})
+            UI.ClickCell(g, 0, 5)
+            Assert.Equal(New String() {"1167", "99"}, New String() {amount(1), amount(8)})
         End Using
     End Sub
 End Class

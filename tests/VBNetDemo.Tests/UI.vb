@@ -74,6 +74,48 @@ Friend Module UI
         Return seen
     End Function
 
+    ''' <summary>
+    ''' Answers a file dialog as a user does: types the path in its file name box (its one editable
+    ''' plain ComboBox) and presses Open or Save. Other windows are left as they are.
+    ''' </summary>
+    Public Function FileName(ByVal path As String) As Action(Of Form)
+        Return Sub(form)
+                   Dim box As ComboBox = NameBox(form)
+                   If box Is Nothing Then Return
+                   box.Text = path
+                   form.AcceptButton.PerformClick()
+               End Sub
+    End Function
+
+    Private Function NameBox(ByVal c As Control) As ComboBox
+        If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then Return CType(c, ComboBox)
+        For Each child As Control In c.Controls
+            Dim found As ComboBox = NameBox(child)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' A left click near the left edge of a cell of the unscrolled grid, through the grid window's own
+    ''' OnMouseDown and OnMouseUp, as Windows Forms calls them on the user's click.
+    ''' </summary>
+    Public Sub ClickCell(ByVal grid As AxFlexCell.AxGrid, ByVal row As Integer, ByVal col As Integer)
+        Dim x As Integer = 4, y As Integer = grid.get_RowHeight(row) \ 2
+        For c As Integer = 0 To col - 1
+            x += grid.Column(c).Width
+        Next
+        For r As Integer = 0 To row - 1
+            y += grid.get_RowHeight(r)
+        Next
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        Dim window As Control = grid.Controls(0)
+        For Each handler As String In {"OnMouseDown", "OnMouseUp"}
+            window.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(window, {e})
+            Application.DoEvents()
+        Next
+    End Sub
+
     ''' <summary>Fills the window's text box, as a user answers an InputBox.</summary>
     Public Function Typing(ByVal text As String) As Action(Of Form)
         Return Sub(form)
