@@ -178,6 +178,8 @@ namespace FlexCellStub
                     using (FileDialog ask = dialog())
                     {
                         ask.Filter = filter;
+                        // The program's folder, where the demos keep their samples.
+                        ask.InitialDirectory = Environment.CurrentDirectory;
                         if (ask.ShowDialog(this) != DialogResult.OK) return false;
                         path = ask.FileName;
                     }
