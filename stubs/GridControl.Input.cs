@@ -435,7 +435,7 @@ namespace FlexCellStub
                     if (!Editable(row, col)) break;
                     EditingRow(row);
                     string text = rows[row].Cells[col].Text;
-                    SetUserText(row, col, text == "1" || string.Equals(text, "true", StringComparison.OrdinalIgnoreCase) ? "0" : "1");
+                    SetUserText(row, col, IsChecked(text) ? "0" : "1");
                     break;
                 case TypeConstants.cellComboBox:
                 case TypeConstants.cellCalendar:

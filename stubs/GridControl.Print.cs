@@ -212,7 +212,7 @@ namespace FlexCellStub
         {
             CellData cell = rows[row].Cells[col];
             bool isFixed = row == 0 || col == 0;
-            using (SolidBrush back = new SolidBrush(Color(isFixed ? backColorFixed : cell.BackColor ?? (row % 2 == 1 ? backColor1 : backColor2))))
+            using (SolidBrush back = new SolidBrush(Color(isFixed ? backColorFixed : BackOf(row, col))))
                 g.FillRectangle(back, bounds);
             if (setup.PrintGridlines)
                 using (Pen pen = new Pen(isFixed ? SystemColors.ControlDark : Color(gridColor)))
@@ -221,15 +221,12 @@ namespace FlexCellStub
             Rectangle inner = Rectangle.Inflate(bounds, -2, -1);
             TypeConstants type = TypeOf(row, col);
             string text = DisplayText(row, col);
-            AlignmentConstants alignment = cell.Alignment ?? (isFixed && row == 0 ? AlignmentConstants.cellCenterCenter : cols[col].Alignment);
+            AlignmentConstants alignment = AlignmentOf(row, col);
             System.Drawing.Image picture;
             if (cell.ImageKey.Length > 0 && images.TryGetValue(cell.ImageKey, out picture))
                 DrawPicture(g, picture, inner, alignment);
             if (type == TypeConstants.cellCheckBox)
-            {
-                Rectangle box = new Rectangle(inner.Left + (inner.Width - 13) / 2, inner.Top + (inner.Height - 13) / 2, 13, 13);
-                ControlPaint.DrawCheckBox(g, box, text == "1" || string.Equals(text, "true", StringComparison.OrdinalIgnoreCase) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
-            }
+                DrawCheck(g, inner, text);
             else
             {
                 Color fore = type == TypeConstants.cellHyperLink ? System.Drawing.Color.Blue : cell.ForeColor.HasValue ? Color(cell.ForeColor.Value) : System.Drawing.Color.Black;

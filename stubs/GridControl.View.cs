@@ -222,7 +222,7 @@ namespace FlexCellStub
             if (isFixed)
                 back = Color((row == 0 && col >= selection.Col1 && col <= selection.Col2 && col > 0) || (col == 0 && row >= selection.Row1 && row <= selection.Row2 && row > 0) ? backColorFixedSel : backColorFixed);
             else
-                back = cell.BackColor.HasValue ? Color(cell.BackColor.Value) : Color(row % 2 == 1 ? backColor1 : backColor2);
+                back = Color(BackOf(row, col));
             if (selected && SelectionMode != SelectionModeContrants.cellSelectionNone)
                 back = System.Drawing.Color.FromArgb((back.R + SystemColors.Highlight.R) / 2, (back.G + SystemColors.Highlight.G) / 2, (back.B + SystemColors.Highlight.B) / 2);
             using (SolidBrush b = new SolidBrush(back)) g.FillRectangle(b, bounds);
@@ -239,7 +239,7 @@ namespace FlexCellStub
             string text = DisplayText(row, col);
             FontData fontData = cell.Font ?? defaultFont;
             Color fore = cell.ForeColor.HasValue ? Color(cell.ForeColor.Value) : SystemColors.WindowText;
-            AlignmentConstants alignment = cell.Alignment ?? (isFixed && row == 0 ? AlignmentConstants.cellCenterCenter : cols[col].Alignment);
+            AlignmentConstants alignment = AlignmentOf(row, col);
 
             System.Drawing.Image picture;
             if (cell.ImageKey.Length > 0 && images.TryGetValue(cell.ImageKey, out picture))
@@ -250,8 +250,7 @@ namespace FlexCellStub
                 switch (type)
                 {
                     case TypeConstants.cellCheckBox:
-                        Rectangle box = new Rectangle(inner.Left + (inner.Width - 13) / 2, inner.Top + (inner.Height - 13) / 2, 13, 13);
-                        ControlPaint.DrawCheckBox(g, box, text == "1" || string.Equals(text, "true", StringComparison.OrdinalIgnoreCase) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+                        DrawCheck(g, inner, text);
                         break;
                     case TypeConstants.cellButton:
                         ControlPaint.DrawButton(g, inner, ButtonState.Normal);
@@ -276,6 +275,30 @@ namespace FlexCellStub
             if (!isFixed && row == activeRow && col == activeCol && DisplayFocusRect)
                 using (Pen focus = new Pen(SystemColors.WindowText) { DashStyle = DashStyle.Dot })
                     g.DrawRectangle(focus, bounds.Left, bounds.Top, bounds.Width - 2, bounds.Height - 2);
+        }
+
+        /// <summary>A scrolled cell's back colour: its own, or BackColor1 and BackColor2 by turns.</summary>
+        internal uint BackOf(int row, int col)
+        {
+            return rows[row].Cells[col].BackColor ?? (row % 2 == 1 ? backColor1 : backColor2);
+        }
+
+        /// <summary>A cell's alignment: its own, else centred in the fixed row, else its column's.</summary>
+        internal AlignmentConstants AlignmentOf(int row, int col)
+        {
+            return rows[row].Cells[col].Alignment ?? (row == 0 ? AlignmentConstants.cellCenterCenter : cols[col].Alignment);
+        }
+
+        /// <summary>A check box cell shows checked for "1" or "true".</summary>
+        internal static bool IsChecked(string text)
+        {
+            return text == "1" || string.Equals(text, "true", StringComparison.OrdinalIgnoreCase);
+        }
+
+        internal static void DrawCheck(Graphics g, Rectangle inner, string text)
+        {
+            Rectangle box = new Rectangle(inner.Left + (inner.Width - 13) / 2, inner.Top + (inner.Height - 13) / 2, 13, 13);
+            ControlPaint.DrawCheckBox(g, box, IsChecked(text) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
         }
 
         private static void DrawPicture(Graphics g, System.Drawing.Image picture, Rectangle r, AlignmentConstants alignment)
