@@ -245,7 +245,7 @@ namespace FlexCellStub
             if (cell.ImageKey.Length > 0 && images.TryGetValue(cell.ImageKey, out picture))
                 DrawPicture(g, picture, inner, alignment);
 
-            using (System.Drawing.Font font = type == TypeConstants.cellHyperLink ? new System.Drawing.Font(fontData.ToFont(), FontStyle.Underline) : fontData.ToFont())
+            using (System.Drawing.Font font = fontData.ToFont(type == TypeConstants.cellHyperLink ? FontStyle.Underline : 0))
             {
                 switch (type)
                 {

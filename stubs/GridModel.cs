@@ -15,9 +15,9 @@ namespace FlexCellStub
 
         public FontData Clone() { return (FontData)MemberwiseClone(); }
 
-        public System.Drawing.Font ToFont()
+        public System.Drawing.Font ToFont(System.Drawing.FontStyle extra = 0)
         {
-            System.Drawing.FontStyle style = (Bold ? System.Drawing.FontStyle.Bold : 0) | (Italic ? System.Drawing.FontStyle.Italic : 0)
+            System.Drawing.FontStyle style = extra | (Bold ? System.Drawing.FontStyle.Bold : 0) | (Italic ? System.Drawing.FontStyle.Italic : 0)
                 | (Underline ? System.Drawing.FontStyle.Underline : 0) | (Strikethrough ? System.Drawing.FontStyle.Strikeout : 0);
             return new System.Drawing.Font(Name, (float)(Size <= 0 ? 9 : Size), style, System.Drawing.GraphicsUnit.Point);
         }
