@@ -1,5 +1,5 @@
-// Plain stand-in for the grid control: draws a chart over its data source, as clustered columns,
-// lines or a pie (the 3D types drawn like their 2D kin), with a legend and data labels.
+// Plain stand-in for the grid control: draws a chart over its data source, as clustered columns
+// or lines (the 3D types drawn like their 2D kin), with a legend and data labels.
 namespace FlexCellStub
 {
     using System;
@@ -29,14 +29,11 @@ namespace FlexCellStub
                 for (int s = 0; s < seriesCount; s++)
                 {
                     int y = legend.Top + s * (font.Height + 2);
-                    using (SolidBrush b = new SolidBrush(ColorOf(chart, s))) g.FillRectangle(b, legend.Left, y + 2, 10, font.Height - 4);
+                    using (SolidBrush b = new SolidBrush(Palette[s % Palette.Length])) g.FillRectangle(b, legend.Left, y + 2, 10, font.Height - 4);
                     g.DrawString(series[s], font, Brushes.Black, legend.Left + 14, y);
                 }
                 Rectangle plot = Rectangle.FromLTRB(area.Left + 36, area.Top + 8, legend.Left - 8, area.Bottom - font.Height - 6);
                 if (plot.Width < 10 || plot.Height < 10) return;
-
-                bool pie = chart.ChartType == ChartTypeConstants.cellPie || chart.ChartType == ChartTypeConstants.cell3DPie;
-                if (pie) { DrawPie(g, plot, values, categories, chart, font); return; }
 
                 double max = 0, min = 0;
                 foreach (double v in values) { max = Math.Max(max, v); min = Math.Min(min, v); }
@@ -58,8 +55,8 @@ namespace FlexCellStub
                 }
                 bool line = chart.ChartType == ChartTypeConstants.cellLine || chart.ChartType == ChartTypeConstants.cell3DLine;
                 for (int s = 0; s < seriesCount; s++)
-                    using (SolidBrush brush = new SolidBrush(ColorOf(chart, s)))
-                    using (Pen pen = new Pen(ColorOf(chart, s), 2))
+                    using (SolidBrush brush = new SolidBrush(Palette[s % Palette.Length]))
+                    using (Pen pen = new Pen(Palette[s % Palette.Length], 2))
                     {
                         PointF? last = null;
                         for (int c = 0; c < categoryCount; c++)
@@ -85,33 +82,6 @@ namespace FlexCellStub
                         }
                     }
             }
-        }
-
-        private static void DrawPie(Graphics g, Rectangle plot, double[,] values, List<string> categories, ChartData chart, Font font)
-        {
-            double total = 0;
-            for (int c = 0; c < categories.Count; c++) total += Math.Max(0, values[0, c]);
-            if (total <= 0) return;
-            int d = Math.Min(plot.Width, plot.Height);
-            Rectangle circle = new Rectangle(plot.Left + (plot.Width - d) / 2, plot.Top + (plot.Height - d) / 2, d, d);
-            float start = -90;
-            for (int c = 0; c < categories.Count; c++)
-            {
-                float sweep = (float)(Math.Max(0, values[0, c]) / total * 360);
-                using (SolidBrush b = new SolidBrush(ColorOf(chart, c))) g.FillPie(b, circle, start, sweep);
-                if (chart.DisplayDataLabels)
-                {
-                    double angle = (start + sweep / 2) * Math.PI / 180;
-                    g.DrawString(categories[c] + " " + values[0, c], font, Brushes.Black, (float)(circle.Left + d / 2 + Math.Cos(angle) * d / 3), (float)(circle.Top + d / 2 + Math.Sin(angle) * d / 3));
-                }
-                start += sweep;
-            }
-        }
-
-        private static Color ColorOf(ChartData chart, int series)
-        {
-            uint ole;
-            return chart.SeriesColors.TryGetValue(series + 1, out ole) ? GridControl.Color(ole) : Palette[series % Palette.Length];
         }
 
         /// <summary>

@@ -178,7 +178,7 @@ namespace FlexCellStub
                     using (FileDialog ask = dialog())
                     {
                         ask.Filter = filter;
-                        // The program's folder, where the demos keep their samples.
+                        // The current folder: the demos start in their output folder, beside their samples.
                         ask.InitialDirectory = Environment.CurrentDirectory;
                         if (ask.ShowDialog(this) != DialogResult.OK) return false;
                         path = ask.FileName;
@@ -221,7 +221,6 @@ namespace FlexCellStub
                     if (borders.Any(l => l != 0)) e.SetAttributeValue(f.Name, string.Join(",", borders.Select(l => (int)l)));
                 }
                 else if (v is List<string> items) e.Add(items.Select(s => new XElement(f.Name, s)));
-                else if (v is Dictionary<int, uint> colours) e.Add(colours.Select(p => new XElement(f.Name, new XAttribute("Series", p.Key), new XAttribute("Color", p.Value))));
                 else
                 {
                     XElement child = Fields(f.Name, v);
@@ -248,7 +247,6 @@ namespace FlexCellStub
                     if (a != null) f.SetValue(target, a.Value.Split(',').Select(s => (LineStyleConstants)int.Parse(s, CultureInfo.InvariantCulture)).ToArray());
                 }
                 else if (type == typeof(List<string>)) f.SetValue(target, e.Elements(f.Name).Select(x => x.Value).ToList());
-                else if (type == typeof(Dictionary<int, uint>)) f.SetValue(target, e.Elements(f.Name).ToDictionary(x => (int)x.Attribute("Series"), x => (uint)x.Attribute("Color")));
                 else if (type != typeof(List<CellData>) && child != null) f.SetValue(target, Read(f.GetValue(target) ?? Activator.CreateInstance(type), child));
             }
             return target;

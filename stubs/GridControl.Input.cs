@@ -19,14 +19,7 @@ namespace FlexCellStub
         /// <summary>The text box placed over the active cell while it is edited.</summary>
         private class CellEditor : TextBox
         {
-            protected override bool IsInputKey(Keys keyData)
-            {
-                switch (keyData & Keys.KeyCode)
-                {
-                    case Keys.Tab: case Keys.Enter: case Keys.Escape: case Keys.Up: case Keys.Down: case Keys.Left: case Keys.Right: return true;
-                }
-                return base.IsInputKey(keyData);
-            }
+            protected override bool IsInputKey(Keys keyData) { return IsGridKey(keyData) || base.IsInputKey(keyData); }
         }
 
         private void InitInput()
@@ -70,12 +63,6 @@ namespace FlexCellStub
             selection = block;
             activeRow = block.Row1; activeCol = block.Col1;
             Changed();
-        }
-
-        /// <summary>Drops the active cell's list when that cell is a combo cell that uses ComboBox(col).</summary>
-        internal void DropDownCombo(int col)
-        {
-            if (TypeOf(activeRow, activeCol) == TypeConstants.cellComboBox && ListColumn(activeRow, activeCol) == col) DropDown(activeRow, activeCol);
         }
 
         /// <summary>The block the selection covers from one cell to another, as SelectionMode says.</summary>
@@ -237,7 +224,7 @@ namespace FlexCellStub
             switch (mask)
             {
                 case MaskConstants.cellNumeric: return char.IsDigit(ch) ? ch : '\0';
-                case MaskConstants.cellLetter: return char.IsLetter(ch) ? ch : '\0';
+                case MaskConstants.cellLetter: return char.IsLetterOrDigit(ch) ? ch : '\0';
                 case MaskConstants.cellUpper: return char.IsLetter(ch) ? char.ToUpper(ch) : '\0';
                 case MaskConstants.cellLower: return char.IsLetter(ch) ? char.ToLower(ch) : '\0';
                 default: return ch;
@@ -353,13 +340,16 @@ namespace FlexCellStub
 
         // The control's own Windows Forms events
 
-        protected override bool IsInputKey(Keys keyData)
+        protected override bool IsInputKey(Keys keyData) { return IsGridKey(keyData) || base.IsInputKey(keyData); }
+
+        /// <summary>The keys that move the active cell or end an edit, which the grid and its editor take as input.</summary>
+        private static bool IsGridKey(Keys keyData)
         {
             switch (keyData & Keys.KeyCode)
             {
                 case Keys.Tab: case Keys.Enter: case Keys.Escape: case Keys.Up: case Keys.Down: case Keys.Left: case Keys.Right: return true;
             }
-            return base.IsInputKey(keyData);
+            return false;
         }
 
         private static short ShiftState(Keys modifiers)

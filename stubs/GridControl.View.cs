@@ -323,6 +323,13 @@ namespace FlexCellStub
                 format.LineAlignment = v == 1 ? StringAlignment.Near : v == 3 ? StringAlignment.Far : StringAlignment.Center;
                 if (!wrap) { format.FormatFlags |= StringFormatFlags.NoWrap; format.Trimming = StringTrimming.None; }
                 using (SolidBrush brush = new SolidBrush(color)) g.DrawString(text, font, brush, r, format);
+                if (!font.Underline) return;
+                // Mono's own underline is a fraction of a pixel thick, and lost where the text lands between pixels.
+                format.SetMeasurableCharacterRanges(new[] { new CharacterRange(0, text.Length) });
+                using (Region region = g.MeasureCharacterRanges(text, font, r, format)[0])
+                using (Pen pen = new Pen(color, font.GetHeight(g) / 16))
+                    foreach (RectangleF line in region.GetRegionScans(new Matrix()))
+                        g.DrawLine(pen, line.Left, line.Bottom - line.Height / 7, line.Right, line.Bottom - line.Height / 7);
             }
         }
 

@@ -266,7 +266,7 @@ namespace FlexCellStub
 
         public FlexCell.ComboBox ComboBox(int Col) { return new ComboBoxObject(this, Col); }
 
-        public Range Range(int FirstRow, int FirstCol, int LastRow, int LastCol) { return new RangeObject(this, new Block(FirstRow, FirstCol, LastRow, LastCol), false); }
+        public Range Range(int FirstRow, int FirstCol, int LastRow, int LastCol) { return new RangeObject(this, new Block(FirstRow, FirstCol, LastRow, LastCol)); }
 
         public void AboutBox()
         {
@@ -279,11 +279,7 @@ namespace FlexCellStub
             Changed();
         }
 
-        public void RemoveChart(int Row, int Col)
-        {
-            charts.Remove(Key(Row, Col));
-            Changed();
-        }
+        public void RemoveChart(int Row, int Col) { throw new NotImplementedException(); }
 
         public void AddItem(string Text, bool DrawCell = true)
         {
@@ -294,11 +290,11 @@ namespace FlexCellStub
             if (DrawCell) Changed(); else UpdateScrollBars();
         }
 
-        public void RemoveItem(int Index) { DeleteRows(Index, Index); }
+        public void RemoveItem(int Index) { throw new NotImplementedException(); }
 
-        public void InsertCol(int StartCol, int Count) { InsertCols(StartCol, Count); }
+        public void InsertCol(int StartCol, int Count) { throw new NotImplementedException(); }
 
-        public void InsertRow(int StartRow, int Count) { InsertRows(StartRow, Count); }
+        public void InsertRow(int StartRow, int Count) { throw new NotImplementedException(); }
 
         /// <summary>Repaints now, even while AutoRedraw is off.</summary>
         void _Grid.Refresh()
@@ -309,7 +305,7 @@ namespace FlexCellStub
             finally { refreshing = false; }
         }
 
-        public void RefreshCell(int Row, int Col) { Changed(); }
+        public void RefreshCell(int Row, int Col) { throw new NotImplementedException(); }
 
         public bool SetRegisterInformation(string RegisteredOwner, string SerialNumber) { return false; }
 
@@ -375,7 +371,7 @@ namespace FlexCellStub
 
         public Cell ActiveCell { get { return new CellObject(this, activeRow, activeCol); } }
 
-        public Selection Selection { get { return new RangeObject(this, selection, true); } }
+        public Selection Selection { get { return new RangeObject(this, selection); } }
 
         public Images Images { get { return new ImagesObject(this); } }
 

@@ -67,14 +67,6 @@ namespace FlexCellStub
         public List<string> ComboList = new List<string>();
         public FontData ComboFont = new FontData();
         public bool ComboLocked;
-
-        public ColumnData Clone()
-        {
-            ColumnData c = (ColumnData)MemberwiseClone();
-            c.ComboList = new List<string>(ComboList);
-            c.ComboFont = ComboFont.Clone();
-            return c;
-        }
     }
 
     public class RowData
@@ -107,7 +99,6 @@ namespace FlexCellStub
         public bool ScaleFont = true;
         public bool HasSource;
         public Block Source;
-        public Dictionary<int, uint> SeriesColors = new Dictionary<int, uint>();
     }
 
     public class PageSetupData

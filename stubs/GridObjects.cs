@@ -3,7 +3,6 @@
 namespace FlexCellStub
 {
     using System;
-    using System.Collections.Generic;
     using FlexCell;
 
     public class CellObject : Cell
@@ -31,7 +30,6 @@ namespace FlexCellStub
             get { return new FontObject(grid, () => Data.Font ?? grid.defaultFont, () => Data.Font ?? (Data.Font = grid.defaultFont.Clone())); }
         }
         public uint ForeColor { get { return Data.ForeColor ?? 0; } set { Set(d => d.ForeColor = value); } }
-        public uint BackColor { get { return Data.BackColor ?? grid.backColor1; } set { Set(d => d.BackColor = value); } }
         public AlignmentConstants Alignment { get { return Data.Alignment ?? grid.cols[col].Alignment; } set { Set(d => d.Alignment = value); } }
         public bool WrapText { get { return Data.WrapText; } set { Set(d => d.WrapText = value); } }
         public double DoubleValue { get { double v; return GridControl.TryNumber(Data.Text, out v) ? v : 0; } }
@@ -39,7 +37,6 @@ namespace FlexCellStub
         public float SingleValue { get { return (float)DoubleValue; } }
         public string ImageKey { get { return Data.ImageKey; } }
         public int Row { get { return row; } }
-        public int Col { get { return col; } }
 
         public void SetFocus() { grid.MoveTo(row, col); }
         public void EnsureVisible() { grid.EnsureVisible(row, col); }
@@ -75,7 +72,7 @@ namespace FlexCellStub
         public bool Locked { get { return Data.Locked; } set { Set(d => d.Locked = value); } }
         public SortIndicatorConstants UserSortIndicator { get { return Data.UserSortIndicator; } set { Set(d => d.UserSortIndicator = value); } }
 
-        public void Sort(ref SortConstants Order) { grid.SortRows(col, Order == SortConstants.cellAscending); }
+        public void Sort(ref SortConstants Order) { throw new NotImplementedException(); }
     }
 
     /// <summary>A block of cells: a Range from the grid, or the grid's current Selection.</summary>
@@ -83,9 +80,8 @@ namespace FlexCellStub
     {
         private readonly GridControl grid;
         private readonly Block block;
-        private readonly bool isSelection;
 
-        public RangeObject(GridControl grid, Block block, bool isSelection) { this.grid = grid; this.block = block; this.isSelection = isSelection; }
+        public RangeObject(GridControl grid, Block block) { this.grid = grid; this.block = block; }
 
         private CellData First { get { return grid.CellAt(Math.Max(0, block.Row1), Math.Max(0, block.Col1)); } }
 
@@ -164,23 +160,23 @@ namespace FlexCellStub
         private ColumnData Data { get { return grid.cols[col]; } }
 
         public void AddItem(string Item) { Data.ComboList.Add(Item ?? ""); }
-        public void RemoveItem(short ListIndex) { Data.ComboList.RemoveAt(ListIndex); }
+        public void RemoveItem(short ListIndex) { throw new NotImplementedException(); }
         public void Clear() { Data.ComboList.Clear(); }
 
         /// <summary>
-        /// The index of the first item that starts with Item (its first Length characters when
-        /// Length is above 0), or -1.
+        /// The index of the first item that equals Item (with Length above 0, that starts with
+        /// Item's first Length characters), or -1.
         /// </summary>
         public int FindItem(string Item, int Length = 0, bool MatchCase = false)
         {
             string key = Item ?? "";
             if (Length > 0 && key.Length > Length) key = key.Substring(0, Length);
             StringComparison how = MatchCase ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase;
-            return Data.ComboList.FindIndex(s => s.StartsWith(key, how));
+            return Data.ComboList.FindIndex(s => Length > 0 ? s.StartsWith(key, how) : string.Equals(s, key, how));
         }
 
         public string get_ListItem(short ListIndex) { return Data.ComboList[ListIndex]; }
-        public void DropDown() { grid.DropDownCombo(col); }
+        public void DropDown() { throw new NotImplementedException(); }
         public stdole.StdFont Font { get { return new FontObject(grid, () => Data.ComboFont, () => Data.ComboFont); } }
         public bool Locked { get { return Data.ComboLocked; } set { Data.ComboLocked = value; } }
     }
@@ -199,7 +195,7 @@ namespace FlexCellStub
             grid.Changed();
         }
 
-        public void SetSeriesColor(int Series, uint Color) { data.SeriesColors[Series] = Color; grid.Changed(); }
+        public void SetSeriesColor(int Series, uint Color) { throw new NotImplementedException(); }
         public ChartTypeConstants ChartType { get { return data.ChartType; } set { data.ChartType = value; grid.Changed(); } }
         public PlotTypeConstants PlotBy { get { return data.PlotBy; } set { data.PlotBy = value; grid.Changed(); } }
         public bool DisplayDataLabels { get { return data.DisplayDataLabels; } set { data.DisplayDataLabels = value; grid.Changed(); } }
@@ -220,24 +216,9 @@ namespace FlexCellStub
             grid.Changed();
         }
 
-        public void Remove(object Key) { grid.images.Remove(KeyOf(Key)); grid.Changed(); }
+        public void Remove(object Key) { throw new NotImplementedException(); }
         public int Count() { return grid.images.Count; }
-        public Image Item(object Key) { string k = KeyOf(Key); return grid.images.ContainsKey(k) ? new ImageObject(grid.images[k]) : null; }
-
-        private string KeyOf(object key)
-        {
-            if (key is int) return new List<string>(grid.images.Keys)[(int)key - 1];
-            return Convert.ToString(key);
-        }
-    }
-
-    public class ImageObject : Image
-    {
-        private readonly System.Drawing.Image picture;
-
-        public ImageObject(System.Drawing.Image picture) { this.picture = picture; }
-
-        public void SaveAs(string Filename) { picture.Save(Filename); }
+        public Image Item(object Key) { throw new NotImplementedException(); }
     }
 
     /// <summary>An OLE font over FontData: reads from one source, writes to another (a cell's own copy).</summary>

@@ -300,11 +300,6 @@ namespace AxFlexCell
       return this.ocx.SaveFile(strFileName);
     }
 
-    public virtual short get_RowHeight(int row)
-    {
-      return this.ocx.get_RowHeight(row);
-    }
-
     public virtual void set_RowHeight(int row, short pVal)
     {
       this.ocx.set_RowHeight(row, pVal);

@@ -65,7 +65,6 @@ namespace FlexCell
         public virtual extern TypeConstants CellType { get; set; }
         public virtual extern stdole.StdFont Font { get; }
         public virtual extern uint ForeColor { get; set; }
-        public virtual extern uint BackColor { get; set; }
         public virtual extern AlignmentConstants Alignment { get; set; }
         public virtual extern bool WrapText { get; set; }
         public virtual extern double DoubleValue { get; }
@@ -73,7 +72,6 @@ namespace FlexCell
         public virtual extern float SingleValue { get; }
         public virtual extern string ImageKey { get; }
         public virtual extern int Row { get; }
-        public virtual extern int Col { get; }
     }
 
     [ClassInterfaceAttribute(ClassInterfaceType.None)]

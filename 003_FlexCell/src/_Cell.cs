@@ -31,7 +31,6 @@ namespace FlexCell
         TypeConstants CellType { get; set; }
         stdole.StdFont Font { get; }
         uint ForeColor { get; set; }
-        uint BackColor { get; set; }
         AlignmentConstants Alignment { get; set; }
         bool WrapText { get; set; }
         double DoubleValue { get; }
@@ -39,6 +38,5 @@ namespace FlexCell
         float SingleValue { get; }
         string ImageKey { get; }
         int Row { get; }
-        int Col { get; }
     }
 }

@@ -135,4 +135,3 @@ namespace FlexCell
         void set_RowHeight([In] int Row, [In] short pVal);
     }
 }
-

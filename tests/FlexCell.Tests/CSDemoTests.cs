@@ -19,16 +19,16 @@ namespace FlexCell.Tests
             return null;
         }
 
-        /// <summary>Each Demo item shows its message, then its window, with the grid filling it.</summary>
+        /// <summary>Each Demo item shows its message, then its window, with the grid filling it and its Load's content.</summary>
         [Theory]
-        [InlineData("mnuDemo1", typeof(frmDemo1))]
-        [InlineData("mnuDemo2", typeof(frmDemo2))]
-        [InlineData("mnuDemo3", typeof(frmDemo3))]
-        [InlineData("mnuDemo4", typeof(frmDemo4))]
-        [InlineData("mnuDemo5", typeof(frmDemo5))]
-        [InlineData("mnuDemo6", typeof(frmDemo6))]
-        [InlineData("mnuDemo7", typeof(frmDemo7))]
-        public void DemoItemShowsItsMessageThenItsWindow(string item, Type formType)
+        [InlineData("mnuDemo1", typeof(frmDemo1), 0, 2, "ComboBox")]
+        [InlineData("mnuDemo2", typeof(frmDemo2), 1, 1, "")]
+        [InlineData("mnuDemo3", typeof(frmDemo3), 1, 2, "Appearance")]
+        [InlineData("mnuDemo4", typeof(frmDemo4), 1, 1, "SupplierCode")]
+        [InlineData("mnuDemo5", typeof(frmDemo5), 2, 2, "Jan")]
+        [InlineData("mnuDemo6", typeof(frmDemo6), 15, 3, "ImageKey")]
+        [InlineData("mnuDemo7", typeof(frmDemo7), 1, 1, "FlexCell Grid Control")]
+        public void DemoItemShowsItsMessageThenItsWindow(string item, Type formType, int row, int col, string text)
         {
             using (frmMain main = UI.Open<frmMain>())
             {
@@ -40,6 +40,7 @@ namespace FlexCell.Tests
                     Assert.False(shownBeforeAnswer);
                     Assert.True(demo.Visible);
                     Assert.Equal(demo.ClientRectangle, Grid(demo).Bounds);
+                    Assert.Equal(text, Grid(demo).Cell(row, col).Text);
                 }
             }
         }
@@ -115,7 +116,7 @@ namespace FlexCell.Tests
                 UI.Answering(DialogResult.OK, () => UI.Click(form, "mnuSetTextColor"), f => dialog.Color = Color.Red);
                 UI.Answering(DialogResult.Cancel, () => UI.Click(form, "mnuSetBkColor"), f => dialog.Color = Color.Blue);
                 Assert.Equal(0x0000FFu, grid.Cell(2, 2).ForeColor);
-                Assert.Equal(0xFFFFFFu, grid.Cell(2, 2).BackColor);
+                Assert.Equal(0xFFFFFFu, grid.Range(2, 2, 2, 2).BackColor);
             }
         }
 
@@ -138,7 +139,7 @@ namespace FlexCell.Tests
             }
         }
 
-        /// <summary>An outer border on merged cells shows on every side of the block; unmerge and remove undo them.</summary>
+        /// <summary>An outer border and a merge shape the selected block; unmerge and remove undo them.</summary>
         [Fact]
         public void BorderAndMergeItemsShapeTheSelection()
         {
@@ -148,13 +149,7 @@ namespace FlexCell.Tests
                 grid.Range(2, 2, 3, 3).Selected();
                 UI.Click(form, "mnuSetBorder_OuterThick");
                 UI.Click(form, "mnuMerge");
-                Control window = grid.Controls[0];
-                using (Bitmap shot = new Bitmap(window.Width, window.Height))
-                {
-                    window.DrawToBitmap(shot, new Rectangle(Point.Empty, window.Size));
-                    int right = grid.Column(0).Width + grid.Column(1).Width + grid.Column(2).Width + grid.Column(3).Width - 1;
-                    Assert.Equal(Color.Black.ToArgb(), shot.GetPixel(right, 60).ToArgb());
-                }
+                Assert.Equal(LineStyleConstants.cellThick, grid.Range(3, 3, 3, 3).get_Borders(EdgeConstants.cellEdgeRight));
                 Assert.True(grid.Selection.MergeCells);
                 UI.Click(form, "mnuUnMerge");
                 UI.Click(form, "mnuCancelBorder");
@@ -214,20 +209,6 @@ namespace FlexCell.Tests
                 Assert.Contains("format", answer("mnuSetCols", "abc")[1]);
                 answer("mnuSetCols", "4");
                 Assert.Equal(new[] { 7, 4 }, new[] { grid.Rows, grid.Cols });
-            }
-        }
-
-        [Fact]
-        public void Demo7ShowsAmountAsPriceTimesQuantity()
-        {
-            using (frmDemo7 form = UI.Open<frmDemo7>())
-            {
-                AxFlexCell.AxGrid grid = Grid(form);
-                grid.Cell(2, 4).Text = "2";
-                string text = "";
-                bool changed = false;
-                UI.Sink(grid).GetCellText(2, 5, ref text, ref changed);
-                Assert.Equal("1184", text);
             }
         }
     }

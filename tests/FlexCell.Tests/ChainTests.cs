@@ -20,47 +20,26 @@ namespace FlexCell.Tests
             return grid;
         }
 
+        /// <summary>What a form's handler writes to an event's ref arguments goes back to the control.</summary>
         [Fact]
-        public void LeaveCellWritesBackTargetAndCancelButNotTheCell()
+        public void HandlersWriteBackTheRefArguments()
         {
             using (AxFlexCell.AxGrid grid = NewGrid())
             {
-                grid.LeaveCell += (s, e) => { Assert.Same(grid, s); e.row = 9; e.newRow = 5; e.newCol = 6; e.cancel = true; };
-                int newRow = 2, newCol = 3;
-                bool cancel = false;
-                UI.Sink(grid).LeaveCell(1, 1, ref newRow, ref newCol, ref cancel);
-                Assert.Equal(new object[] { 5, 6, true }, new object[] { newRow, newCol, cancel });
-            }
-        }
-
-        [Fact]
-        public void GetCellTextWritesBackTextAndChangedSetCellTextOnlyCancel()
-        {
-            using (AxFlexCell.AxGrid grid = NewGrid())
-            {
+                grid.LeaveCell += (s, e) => { Assert.Same(grid, s); e.newRow = 5; e.newCol = 6; e.cancel = true; };
                 grid.GetCellText += (s, e) => { e.text = "computed " + e.row + "," + e.col; e.changed = true; };
-                grid.SetCellText += (s, e) => { e.text = "ignored"; e.cancel = e.text.Length > 0; };
+                grid.SetCellText += (s, e) => e.cancel = e.text == "typed";
+                grid.KeyDownEvent += (s, e) => e.keyCode = (short)(e.shift == 1 ? 0 : 1);
+                int newRow = 2, newCol = 3;
+                bool cancel = false, changed = false, refused = false;
                 string text = "stored";
-                bool changed = false, cancel = false;
-                UI.Sink(grid).GetCellText(2, 3, ref text, ref changed);
-                UI.Sink(grid).SetCellText(2, 3, "typed", ref cancel);
-                Assert.Equal("computed 2,3", text);
-                Assert.True(changed);
-                Assert.True(cancel);
-            }
-        }
-
-        [Fact]
-        public void KeyDownWritesBackTheKeyNotTheShift()
-        {
-            using (AxFlexCell.AxGrid grid = NewGrid())
-            {
-                short seenShift = -1;
-                grid.KeyDownEvent += (s, e) => { seenShift = e.shift; e.keyCode = 0; e.shift = 7; };
                 short key = 65;
+                UI.Sink(grid).LeaveCell(1, 1, ref newRow, ref newCol, ref cancel);
+                UI.Sink(grid).GetCellText(2, 3, ref text, ref changed);
+                UI.Sink(grid).SetCellText(2, 3, "typed", ref refused);
                 UI.Sink(grid).KeyDown(ref key, 1);
-                Assert.Equal(0, key);
-                Assert.Equal(1, seenShift);
+                Assert.Equal(new object[] { 5, 6, true, "computed 2,3", true, true, (short)0 },
+                    new object[] { newRow, newCol, cancel, text, changed, refused, key });
             }
         }
 

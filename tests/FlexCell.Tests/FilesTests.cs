@@ -18,27 +18,17 @@ namespace FlexCell.Tests
         public void Dispose() { files.ForEach(File.Delete); }
 
         /// <summary>
-        /// Clicks a Demo2 menu item; a file dialog it opens gets the path typed and accepted,
-        /// any other window is closed with OK. Returns the other windows' titles.
+        /// Clicks a Demo2 menu item; the file dialog it opens gets the path typed and accepted,
+        /// any later window is closed with OK. Returns the later windows' texts.
         /// </summary>
         private static List<string> Choosing(frmDemo2 form, string menuItem, string path)
         {
-            List<string> seen = new List<string>();
-            Timer timer = new Timer { Interval = 100 };
-            timer.Tick += (s, e) =>
+            List<string> seen = UI.Answering(DialogResult.OK, () => UI.Click(form, menuItem), f =>
             {
-                foreach (Form f in Application.OpenForms)
-                    if (f.Modal)
-                    {
-                        ComboBox name = Find(f);
-                        if (name != null) { name.Text = path; f.AcceptButton.PerformClick(); }
-                        else { seen.Add(f.Text); f.DialogResult = DialogResult.OK; f.Close(); }
-                        break;
-                    }
-            };
-            timer.Start();
-            try { UI.Click(form, menuItem); }
-            finally { timer.Dispose(); }
+                ComboBox name = Find(f);
+                if (name != null) { name.Text = path; f.AcceptButton.PerformClick(); }
+            });
+            seen.RemoveAt(0);
             return seen;
         }
 

@@ -31,8 +31,8 @@ namespace FlexCell.Tests
                 Assert.Single(UI.Answering(DialogResult.OK, () => UI.Type(grid, "tel", Keys.Enter)));
                 Assert.Equal(1, grid.ActiveCell.Row);
                 UI.Type(grid, "Code", Keys.Tab);
-                Assert.Single(UI.Answering(DialogResult.OK, () => UI.Type(grid, "chr", Keys.Tab)));
-                Assert.Equal(2, grid.ActiveCell.Col);
+                Assert.Single(UI.Answering(DialogResult.OK, () => UI.Type(grid, "var", Keys.Tab)));
+                Assert.Equal("var", grid.ActiveCell.Text);
             }
         }
 
@@ -68,10 +68,11 @@ namespace FlexCell.Tests
             using (frmDemo3 form = UI.Open<frmDemo3>())
             {
                 AxGrid grid = UI.Field<AxGrid>(form, "axGrid1");
+                _Grid ocx = UI.Field<_Grid>(grid, "ocx");
                 UI.ClickCell(grid, 1, 1);
-                Assert.Equal(0, grid.get_RowHeight(2));
+                Assert.Equal(0, ocx.get_RowHeight(2));
                 UI.ClickCell(grid, 1, 1);
-                Assert.Equal(18, grid.get_RowHeight(9));
+                Assert.Equal(18, ocx.get_RowHeight(9));
             }
         }
 

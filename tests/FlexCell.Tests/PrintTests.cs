@@ -16,25 +16,14 @@ namespace FlexCell.Tests
             using (frmDemo5 form = UI.Open<frmDemo5>())
             {
                 int pages = 0;
-                System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer { Interval = 100 };
-                timer.Tick += (s, e) =>
+                UI.Answering(DialogResult.OK, () => UI.Click(form, "mnuPrintPreview"), f =>
                 {
-                    foreach (Form f in Application.OpenForms)
-                        if (f is PrintPreviewDialog)
-                        {
-                            timer.Stop();
-                            PreviewPrintController preview = new PreviewPrintController();
-                            PrintDocument document = ((PrintPreviewDialog)f).Document;
-                            document.PrintController = preview;
-                            document.Print();
-                            pages = preview.GetPreviewPageInfo().Length;
-                            f.Close();
-                            break;
-                        }
-                };
-                timer.Start();
-                UI.Click(form, "mnuPrintPreview");
-                timer.Dispose();
+                    PreviewPrintController preview = new PreviewPrintController();
+                    PrintDocument document = ((PrintPreviewDialog)f).Document;
+                    document.PrintController = preview;
+                    document.Print();
+                    pages = preview.GetPreviewPageInfo().Length;
+                });
                 Assert.True(pages >= 1);
             }
         }

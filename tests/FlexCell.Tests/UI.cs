@@ -47,9 +47,10 @@ namespace FlexCell.Tests
         /// <summary>A left click near the left edge of a cell of the unscrolled grid.</summary>
         public static void ClickCell(AxFlexCell.AxGrid grid, int row, int col)
         {
-            int x = 4, y = grid.get_RowHeight(row) / 2;
+            _Grid ocx = Field<_Grid>(grid, "ocx");
+            int x = 4, y = ocx.get_RowHeight(row) / 2;
             for (int c = 0; c < col; c++) x += grid.Column(c).Width;
-            for (int r = 0; r < row; r++) y += grid.get_RowHeight(r);
+            for (int r = 0; r < row; r++) y += ocx.get_RowHeight(r);
             MouseEventArgs e = new MouseEventArgs(MouseButtons.Left, 1, x, y, 0);
             Raise(grid, "OnMouseDown", e);
             Raise(grid, "OnMouseUp", e);

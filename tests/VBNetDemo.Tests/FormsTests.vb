@@ -60,7 +60,7 @@ Public Class FormsTests
             UI.Answering(DialogResult.OK, Sub() UI.ClickMenu(form, "mnuSetBkColor"))
             Dim c As FlexCell.Cell = g.Cell(3, 3)
             Assert.Equal(New Object() {True, "Verdana", 14D, FlexCell.AlignmentConstants.cellRightBottom, True, 0UI},
-                         New Object() {c.Font.Bold, c.Font.Name, c.Font.Size, c.Alignment, c.WrapText, c.BackColor})
+                         New Object() {c.Font.Bold, c.Font.Name, c.Font.Size, c.Alignment, c.WrapText, g.Range(3, 3, 3, 3).BackColor})
             Assert.Equal(FlexCell.LineStyleConstants.cellThick, g.Range(2, 2, 3, 3).get_Borders(FlexCell.EdgeConstants.cellEdgeBottom))
             Assert.True(g.Selection.Locked)
         End Using
@@ -115,11 +115,12 @@ Public Class FormsTests
     Public Sub Demo3FoldsACategoryAndFillsItsEditors()
         Using form As frmDemo3 = UI.Open(Of frmDemo3)()
             Dim g As AxFlexCell.AxGrid = Grid(form)
+            Dim ocx As FlexCell._Grid = UI.Field(Of FlexCell._Grid)(g, "ocx")
             g.Cell(10, 1).SetFocus()
             UI.Sink(g).Click()
-            Assert.Equal(New Object() {"Image1", 0S}, New Object() {g.Cell(10, 1).ImageKey, g.get_RowHeight(14)})
+            Assert.Equal(New Object() {"Image1", 0S}, New Object() {g.Cell(10, 1).ImageKey, ocx.get_RowHeight(14)})
             UI.Sink(g).Click()
-            Assert.Equal(New Object() {"Image2", 18S}, New Object() {g.Cell(10, 1).ImageKey, g.get_RowHeight(14)})
+            Assert.Equal(New Object() {"Image2", 18S}, New Object() {g.Cell(10, 1).ImageKey, ocx.get_RowHeight(14)})
             UI.Sink(g).ComboDropDown(4, 3)
             Assert.Equal("5 - Sizable ToolWindow", g.ComboBox(0).get_ListItem(5))
             g.Cell(16, 3).SetFocus()
@@ -142,6 +143,9 @@ Public Class FormsTests
                 cancel = False
                 UI.Sink(g).LeaveCell(10, 1, newRow, newCol, cancel)
                 Assert.Equal(New Object() {False, "char", "10", "1"}, New Object() {cancel, g.Cell(10, 2).Text, g.Cell(10, 3).Text, g.Cell(10, 4).Text})
+                g.Cell(11, 1).SetFocus()
+                Assert.Empty(UI.Answering(DialogResult.OK, Sub() UI.TypeKeys(g, "Fax2", Keys.Enter)))
+                Assert.Equal("Fax2", g.Cell(11, 1).Text)
                 g.Cell(10, 2).Text = "string"
                 Assert.Contains("must match", Assert.Single(UI.Answering(DialogResult.OK, Sub() UI.Sink(g).LeaveCell(10, 2, newRow, newCol, cancel))))
                 g.Cell(10, 2).Text = "int"

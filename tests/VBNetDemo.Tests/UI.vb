@@ -101,19 +101,34 @@ Friend Module UI
     ''' OnMouseDown and OnMouseUp, as Windows Forms calls them on the user's click.
     ''' </summary>
     Public Sub ClickCell(ByVal grid As AxFlexCell.AxGrid, ByVal row As Integer, ByVal col As Integer)
-        Dim x As Integer = 4, y As Integer = grid.get_RowHeight(row) \ 2
+        Dim ocx As FlexCell._Grid = Field(Of FlexCell._Grid)(grid, "ocx")
+        Dim x As Integer = 4, y As Integer = ocx.get_RowHeight(row) \ 2
         For c As Integer = 0 To col - 1
             x += grid.Column(c).Width
         Next
         For r As Integer = 0 To row - 1
-            y += grid.get_RowHeight(r)
+            y += ocx.get_RowHeight(r)
         Next
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
-        Dim window As Control = grid.Controls(0)
-        For Each handler As String In {"OnMouseDown", "OnMouseUp"}
-            window.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(window, {e})
-            Application.DoEvents()
+        Raise(grid, "OnMouseDown", e)
+        Raise(grid, "OnMouseUp", e)
+    End Sub
+
+    ''' <summary>Types the text into the grid, then presses the given keys.</summary>
+    Public Sub TypeKeys(ByVal grid As AxFlexCell.AxGrid, ByVal text As String, ByVal ParamArray presses As Keys())
+        For Each ch As Char In text
+            Raise(grid, "OnKeyPress", New KeyPressEventArgs(ch))
         Next
+        For Each key As Keys In presses
+            Raise(grid, "OnKeyDown", New KeyEventArgs(key))
+        Next
+    End Sub
+
+    ''' <summary>Calls the grid window's own handler, as Windows Forms does on the user's action.</summary>
+    Private Sub Raise(ByVal grid As AxFlexCell.AxGrid, ByVal handler As String, ByVal e As EventArgs)
+        Dim window As Control = grid.Controls(0)
+        window.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(window, {e})
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Fills the window's text box, as a user answers an InputBox.</summary>
