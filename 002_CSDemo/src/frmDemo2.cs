@@ -264,7 +264,7 @@ namespace CSDemo
 			this.mnuNew.Click += new System.EventHandler(this.mnuNew_Click);
 			// mnuOpen
 			this.mnuOpen.Index = 1;
-			this.mnuOpen.Shortcut = System.Windows.Forms.Shortcut.CtrlN;
+			this.mnuOpen.Shortcut = System.Windows.Forms.Shortcut.CtrlO;
 			this.mnuOpen.Text = "Open";
 			this.mnuOpen.Click += new System.EventHandler(this.mnuOpen_Click);
 			// mnuSave

@@ -152,7 +152,7 @@ namespace CSDemo
 				case "tinyint" : 
 					return "1";
 				case "uniqueidentifier" : 
-					return "50";
+					return "16";
 				case "varbinary" : 
 					return "50";
 				case "varchar" : 
@@ -201,7 +201,7 @@ namespace CSDemo
 
 
 			(axGrid1.Column(1) as FlexCell.Column).Mask = 
-				FlexCell.MaskConstants.cellNoMask;
+				FlexCell.MaskConstants.cellLetter;
 			(axGrid1.Column(2) as FlexCell.Column).Mask = 
 				FlexCell.MaskConstants.cellNoMask;
 			(axGrid1.Column(3) as FlexCell.Column).Mask =

@@ -230,7 +230,7 @@ namespace CSDemo
 				FlexCell.LineStyleConstants.cellThin); 
 			axGrid1.Range (6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
 				FlexCell.LineStyleConstants.cellThin); 
-			axGrid1.Range (6, 1, 15, 1).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom, 
+			axGrid1.Range (6, 1, 15, 3).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom, 
 				FlexCell.LineStyleConstants.cellThin); 
 
 			// Editing is blocked only after all content has been written.

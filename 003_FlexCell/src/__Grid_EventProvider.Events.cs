@@ -157,9 +157,17 @@ internal sealed partial class __Grid_EventProvider
     }
 
     /// <summary>
+    /// Runs the teardown when the provider is collected without Dispose.
+    /// </summary>
+    ~__Grid_EventProvider()
+    {
+        UnadviseAll();
+    }
+
+    /// <summary>
     /// Unadvises every helper still connected and drops the connection point.
     /// </summary>
-    public void Finalize()
+    private void UnadviseAll()
     {
         System.Threading.Monitor.Enter(this);
         try

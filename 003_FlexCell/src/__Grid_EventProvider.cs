@@ -94,9 +94,10 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            // The count is read once before the loop. Using it after RemoveAt is sound only
+            // The count is read once before the loop, as 0 while no list exists (nothing added yet,
+            // or the last handler already removed). Using it after RemoveAt is sound only
             // because the loop breaks straight after the removal and never reads another index.
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             // Only the first matching helper is removed, so a delegate added twice stays advised
             // once until it is removed again. If no helper matches, the loop ends and the list and
@@ -175,7 +176,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -239,7 +240,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -303,7 +304,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -367,7 +368,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -431,7 +432,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -494,7 +495,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -558,7 +559,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -621,7 +622,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -684,7 +685,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -747,7 +748,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -811,7 +812,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -874,7 +875,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -938,7 +939,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1001,7 +1002,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1065,7 +1066,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1127,7 +1128,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1190,7 +1191,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1253,7 +1254,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1316,7 +1317,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1379,7 +1380,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1443,7 +1444,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1505,7 +1506,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1568,7 +1569,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1631,7 +1632,7 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
         System.Threading.Monitor.Enter(this);
         try
         {
-            int cnt = m_aEventSinkHelpers.Count;
+            int cnt = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
             int i;
             for (i = 0; i < cnt; i++)
             {
@@ -1673,8 +1674,8 @@ internal sealed partial class __Grid_EventProvider : __Grid_Event, System.IDispo
     /// </summary>
     public void Dispose()
     {
-        // Finalize is invoked directly to do the teardown.
-        Finalize();
+        // The teardown that the destructor also runs is invoked directly.
+        UnadviseAll();
         // SuppressFinalize takes the object off the finalization queue so the collector does not
         // run the same teardown a second time.
         System.GC.SuppressFinalize (this);

@@ -52,7 +52,7 @@ Partial Class frmDemo4
             Case "tinyint"
                 Return "1"
             Case "uniqueidentifier"
-                Return "50"
+                Return "16"
             Case "varbinary"
                 Return "50"
             Case "varchar"

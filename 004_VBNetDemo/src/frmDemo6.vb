@@ -149,7 +149,7 @@ Public Class frmDemo6
             .set_Borders(FlexCell.EdgeConstants.cellEdgeRight, FlexCell.LineStyleConstants.cellThin)
         End With
 
-        AxGrid1.Range(6, 1, 15, 1).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
+        AxGrid1.Range(6, 1, 15, 3).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, FlexCell.LineStyleConstants.cellThin)
 
         AxGrid1.ReadOnly = True
         AxGrid1.AutoRedraw = True

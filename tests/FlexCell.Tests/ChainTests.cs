@@ -53,6 +53,7 @@ namespace FlexCell.Tests
                 ocx.Rows = 200;
                 int scrolls = 0;
                 __Grid_ScrollEventHandler handler = () => scrolls++;
+                ocx.Scroll -= handler;
                 ocx.Scroll += handler;
                 ocx.Cell(150, 1).EnsureVisible();
                 ocx.Scroll -= handler;

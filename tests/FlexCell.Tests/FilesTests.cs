@@ -71,6 +71,9 @@ namespace FlexCell.Tests
                 Assert.Equal("", grid.Cell(1, 1).Text);
                 Assert.Empty(Choosing(form, "mnuOpen", path));
                 Assert.Equal("Plums <&>", grid.Cell(1, 1).Text);
+                List<string> seen = UI.Answering(DialogResult.Cancel, () => UI.Press(form, Keys.Control | Keys.O));
+                Assert.Contains("Can not open the file.", seen[1]);
+                Assert.Equal("Plums <&>", grid.Cell(1, 1).Text);
                 Assert.True(grid.Cell(2, 3).Font.Bold);
                 Assert.Equal(130, grid.Column(2).Width);
                 grid.Range(1, 1, 1, 1).Selected();

@@ -18,6 +18,9 @@ namespace FlexCell.Tests
                 var shown = UI.Answering(DialogResult.OK, () => UI.Type(grid, "12a34", Keys.Enter));
                 Assert.Equal(2, shown.Count);
                 Assert.Equal("123", grid.Cell(1, 3).Text);
+                UI.ClickCell(grid, 1, 1);
+                Assert.Contains("Field name", Assert.Single(UI.Answering(DialogResult.OK, () => UI.Type(grid, "Fax#2", Keys.Enter))));
+                Assert.Equal("Fax2", grid.Cell(1, 1).Text);
             }
         }
 

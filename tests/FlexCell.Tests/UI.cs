@@ -18,6 +18,13 @@ namespace FlexCell.Tests
 
         public static void Click(object form, string menuItem) { Field<MenuItem>(form, menuItem).PerformClick(); }
 
+        /// <summary>Presses a key on the form as its window gets it, so that menu shortcuts apply.</summary>
+        public static void Press(Form form, Keys keys)
+        {
+            Message msg = Message.Create(form.Handle, 0x100, (IntPtr)(int)keys, IntPtr.Zero);
+            typeof(Form).GetMethod("ProcessCmdKey", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form, new object[] { msg, keys });
+        }
+
         /// <summary>Shows the form, as Show() does, so that its Load handler runs.</summary>
         public static T Open<T>() where T : Form, new()
         {
