@@ -210,7 +210,7 @@ namespace FlexCell
     
     [ClassInterfaceAttribute(ClassInterfaceType.None)]
     [ComImportAttribute()]
-    [TypeLibTypeAttribute(((short)(32)))]
+    [TypeLibTypeAttribute(TypeLibTypeFlags.FControl)]
     [GuidAttribute("01B0D4D5-0F29-400E-AE0B-F209C018C1F0")]
     [ComSourceInterfacesAttribute("FlexCell.__Grid\0\0")]
     public class GridClass : _Grid, Grid, __Grid_Event

@@ -11,15 +11,15 @@ namespace FlexCell {
         /// Each event method follows the same rule: it calls the matching handler field when one is
         /// set and otherwise returns without doing anything.
         /// </summary>
-        public void RowHeightChange(int b, int c) {
+        public void RowHeightChange(int FirstRow, int LastRow) {
             if ((this.m_RowHeightChangeDelegate != null)) {
-                this.m_RowHeightChangeDelegate(b, c);
+                this.m_RowHeightChangeDelegate(FirstRow, LastRow);
             }
         }
 
-        public void ColWidthChange(int b, int c) {
+        public void ColWidthChange(int FirstCol, int LastCol) {
             if ((this.m_ColWidthChangeDelegate != null)) {
-                this.m_ColWidthChangeDelegate(b, c);
+                this.m_ColWidthChangeDelegate(FirstCol, LastCol);
             }
         }
 
@@ -29,9 +29,9 @@ namespace FlexCell {
             }
         }
 
-        public void RowColChange(int b, int c) {
+        public void RowColChange(int Row, int Col) {
             if ((this.m_RowColChangeDelegate != null)) {
-                this.m_RowColChangeDelegate(b, c);
+                this.m_RowColChangeDelegate(Row, Col);
             }
         }
 
@@ -39,103 +39,104 @@ namespace FlexCell {
         /// All four values are ref, so a handler's changes reach the grid, as in the other mouse
         /// events.
         /// </summary>
-        public void MouseUp(ref short b, ref short c, ref float d, ref float e) {
+        public void MouseUp(ref short Button, ref short Shift, ref float x, ref float y) {
             if ((this.m_MouseUpDelegate != null)) {
-                this.m_MouseUpDelegate(ref b, ref c, ref d, ref e);
+                this.m_MouseUpDelegate(ref Button, ref Shift, ref x, ref y);
             }
         }
 
-        public void MouseMove(ref short b, ref short c, ref float d, ref float e) {
+        public void MouseMove(ref short Button, ref short Shift, ref float x, ref float y) {
             if ((this.m_MouseMoveDelegate != null)) {
-                this.m_MouseMoveDelegate(ref b, ref c, ref d, ref e);
+                this.m_MouseMoveDelegate(ref Button, ref Shift, ref x, ref y);
             }
         }
 
-        public void MouseDown(ref short b, ref short c, ref float d, ref float e) {
+        public void MouseDown(ref short Button, ref short Shift, ref float x, ref float y) {
             if ((this.m_MouseDownDelegate != null)) {
-                this.m_MouseDownDelegate(ref b, ref c, ref d, ref e);
+                this.m_MouseDownDelegate(ref Button, ref Shift, ref x, ref y);
             }
         }
 
-        public void MaskError(int b, int c) {
+        public void MaskError(int Row, int Col) {
             if ((this.m_MaskErrorDelegate != null)) {
-                this.m_MaskErrorDelegate(b, c);
+                this.m_MaskErrorDelegate(Row, Col);
             }
         }
 
         /// <summary>
-        /// c is passed by ref, so whatever the handler assigns to it is what the grid gets back
+        /// Cancel is passed by ref, so whatever the handler assigns to it is what the grid gets back
         /// when this returns. With no handler it comes back unchanged.
         /// </summary>
-        public void LeaveRow(int b, ref bool c) {
+        public void LeaveRow(int Row, ref bool Cancel) {
             if ((this.m_LeaveRowDelegate != null)) {
-                this.m_LeaveRowDelegate(b, ref c);
+                this.m_LeaveRowDelegate(Row, ref Cancel);
             }
         }
 
         /// <summary>
-        /// d, e and f go to the handler by ref and come back to the grid with any changes. b and c
-        /// are copies, so changing them in the handler has no effect outside.
+        /// NewRow, NewCol and Cancel go to the handler by ref and come back to the grid with any
+        /// changes. Row and Col are copies, so changing them in the handler has no effect outside.
         /// </summary>
-        public void LeaveCell(int b, int c, ref int d, ref int e, ref bool f) {
+        public void LeaveCell(int Row, int Col, ref int NewRow, ref int NewCol, ref bool Cancel) {
             if ((this.m_LeaveCellDelegate != null)) {
-                this.m_LeaveCellDelegate(b, c, ref d, ref e, ref f);
+                this.m_LeaveCellDelegate(Row, Col, ref NewRow, ref NewCol, ref Cancel);
             }
         }
 
-        public void KeyUp(ref short b, ref short c) {
+        public void KeyUp(ref short KeyCode, ref short Shift) {
             if ((this.m_KeyUpDelegate != null)) {
-                this.m_KeyUpDelegate(ref b, ref c);
+                this.m_KeyUpDelegate(ref KeyCode, ref Shift);
             }
         }
 
         /// <summary>
-        /// b is ref, so a key code the handler assigns is the one the grid sees afterwards.
+        /// KeyAscii is ref, so a key code the handler assigns is the one the grid sees afterwards.
         /// </summary>
-        public void KeyPress(ref short b) {
+        public void KeyPress(ref short KeyAscii) {
             if ((this.m_KeyPressDelegate != null)) {
-                this.m_KeyPressDelegate(ref b);
+                this.m_KeyPressDelegate(ref KeyAscii);
             }
         }
 
         /// <summary>
-        /// Only b is ref. c is a copy, so a handler that changes c has no effect on the caller.
+        /// Only KeyCode is ref. Shift is a copy, so a handler that changes Shift has no effect on the
+        /// caller.
         /// </summary>
-        public void KeyDown(ref short b, short c) {
+        public void KeyDown(ref short KeyCode, short Shift) {
             if ((this.m_KeyDownDelegate != null)) {
-                this.m_KeyDownDelegate(ref b, c);
+                this.m_KeyDownDelegate(ref KeyCode, Shift);
             }
         }
 
         /// <summary>
-        /// Only e comes back to the grid. The text d is a copy, so the handler can read it but
+        /// Only Cancel comes back to the grid. Text is a copy, so the handler can read it but
         /// cannot change it for the caller.
         /// </summary>
-        public void SetCellText(int b, int c, string d, ref bool e) {
+        public void SetCellText(int Row, int Col, string Text, ref bool Cancel) {
             if ((this.m_SetCellTextDelegate != null)) {
-                this.m_SetCellTextDelegate(b, c, d, ref e);
+                this.m_SetCellTextDelegate(Row, Col, Text, ref Cancel);
             }
         }
 
         /// <summary>
-        /// d and e are ref, so the handler can supply the cell's text and set the flag. With no
-        /// handler both return exactly as the grid passed them.
+        /// Text and Changed are ref, so the handler can supply the cell's text and set the flag. With
+        /// no handler both return exactly as the grid passed them.
         /// </summary>
-        public void GetCellText(int b, int c, ref string d, ref bool e) {
+        public void GetCellText(int Row, int Col, ref string Text, ref bool Changed) {
             if ((this.m_GetCellTextDelegate != null)) {
-                this.m_GetCellTextDelegate(b, c, ref d, ref e);
+                this.m_GetCellTextDelegate(Row, Col, ref Text, ref Changed);
             }
         }
 
-        public void EnterRow(int b) {
+        public void EnterRow(int Row) {
             if ((this.m_EnterRowDelegate != null)) {
-                this.m_EnterRowDelegate(b);
+                this.m_EnterRowDelegate(Row);
             }
         }
 
-        public void EditRow(int b) {
+        public void EditRow(int Row) {
             if ((this.m_EditRowDelegate != null)) {
-                this.m_EditRowDelegate(b);
+                this.m_EditRowDelegate(Row);
             }
         }
 
@@ -145,15 +146,15 @@ namespace FlexCell {
             }
         }
 
-        public void ComboDropDown(int b, int c) {
+        public void ComboDropDown(int Row, int Col) {
             if ((this.m_ComboDropDownDelegate != null)) {
-                this.m_ComboDropDownDelegate(b, c);
+                this.m_ComboDropDownDelegate(Row, Col);
             }
         }
 
-        public void ComboClick(short b) {
+        public void ComboClick(short Index) {
             if ((this.m_ComboClickDelegate != null)) {
-                this.m_ComboClickDelegate(b);
+                this.m_ComboClickDelegate(Index);
             }
         }
 
@@ -163,27 +164,27 @@ namespace FlexCell {
             }
         }
 
-        public void CellChange(int b, int c) {
+        public void CellChange(int Row, int Col) {
             if ((this.m_CellChangeDelegate != null)) {
-                this.m_CellChangeDelegate(b, c);
+                this.m_CellChangeDelegate(Row, Col);
             }
         }
 
-        public void ButtonClick(int b, int c) {
+        public void ButtonClick(int Row, int Col) {
             if ((this.m_ButtonClickDelegate != null)) {
-                this.m_ButtonClickDelegate(b, c);
+                this.m_ButtonClickDelegate(Row, Col);
             }
         }
 
-        public void BeforeUserSort(int b) {
+        public void BeforeUserSort(int Col) {
             if ((this.m_BeforeUserSortDelegate != null)) {
-                this.m_BeforeUserSortDelegate(b);
+                this.m_BeforeUserSortDelegate(Col);
             }
         }
 
-        public void AfterUserSort(int b) {
+        public void AfterUserSort(int Col) {
             if ((this.m_AfterUserSortDelegate != null)) {
-                this.m_AfterUserSortDelegate(b);
+                this.m_AfterUserSortDelegate(Col);
             }
         }
 
