@@ -142,8 +142,8 @@ namespace CSDemo
 			//and grid lines.
 			axGrid1.GridColor = axGrid1.BackColor1;
 			//Set up the cell borders inside the properties.
-			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeLeft  ,FlexCell.LineStyleConstants.cellThin);
 			// Rows 1 to 21 in columns 2 and 3 get a thin line on every edge and on both diagonals.
+			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeLeft  ,FlexCell.LineStyleConstants.cellThin);
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeTop   ,FlexCell.LineStyleConstants.cellThin);
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeRight ,FlexCell.LineStyleConstants.cellThin);
 			axGrid1.Range (1,2,axGrid1.Rows -1 ,3).set_Borders (FlexCell.EdgeConstants.cellEdgeBottom,FlexCell.LineStyleConstants.cellThin);
@@ -152,10 +152,10 @@ namespace CSDemo
 
 			//For the sake of this example, we assume that our assembly is located in the same directory as the example.
 			string sExeDir;
-			// The +1 keeps the trailing backslash in sExeDir. With no backslash, a is 0 and the
+			// The +1 keeps the trailing backslash in sExeDir. With no backslash, iPosition is 0 and the
 			// image names stay relative to the current directory.
-			int a = System.Reflection.Assembly.GetExecutingAssembly().Location.LastIndexOf ("\\")+1;
-			sExeDir = System.Reflection.Assembly.GetExecutingAssembly().Location.Substring (0 ,a);
+			int iPosition = System.Reflection.Assembly.GetExecutingAssembly().Location.LastIndexOf ("\\")+1;
+			sExeDir = System.Reflection.Assembly.GetExecutingAssembly().Location.Substring (0 ,iPosition);
 
 			// Centring column 1 keeps the category images in the middle of that column.
 			axGrid1.Range (1,1,axGrid1.Rows -1 ,1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter  ;
@@ -171,15 +171,15 @@ namespace CSDemo
 			axGrid1.Range (1,2,1,3).Merge ();
 			//we use the default Text cell type for Appearance, but we chenge the types of the cells 
 			//we also use pickable list boxes, for the corresponding properties
-			axGrid1.Cell (2,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			// Every dropdown cell needs a matching case in axGrid1_ComboDropDown, or its list
 			// stays as it was.
+			axGrid1.Cell (2,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			axGrid1.Cell (4,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			axGrid1.Cell (7,3).CellType  = FlexCell.TypeConstants.cellComboBox ;
 			//We also use button cells for the colors and the picture.
-			axGrid1.Cell (3,3).CellType  = FlexCell.TypeConstants.cellButton ;
 			// Every button cell needs a matching case in axGrid1_ButtonClick, or clicking it
 			// changes nothing.
+			axGrid1.Cell (3,3).CellType  = FlexCell.TypeConstants.cellButton ;
 			axGrid1.Cell (6,3).CellType  = FlexCell.TypeConstants.cellButton ;
 			axGrid1.Cell (8,3).CellType  = FlexCell.TypeConstants.cellButton ;
 			axGrid1.Cell (9,3).CellType  = FlexCell.TypeConstants.cellButton ;

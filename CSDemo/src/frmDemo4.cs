@@ -178,78 +178,78 @@ namespace CSDemo
 			// Column 0 is the narrow row-header column, so six columns give the five data columns
 			// 1 to 5.
 			axGrid1.Cols = 6;
-			//'// set column name
-			(axGrid1.Cell(0, 1) as FlexCell.Cell).Text = "Field";
-			(axGrid1.Cell(0, 2) as FlexCell.Cell).Text = "Type";
-			(axGrid1.Cell(0, 3) as FlexCell.Cell).Text = "Length";
-			(axGrid1.Cell(0, 4) as FlexCell.Cell).Text = "Null";
-			(axGrid1.Cell(0, 5) as FlexCell.Cell).Text = "Description";
+			// set column name
+			axGrid1.Cell(0, 1).Text = "Field";
+			axGrid1.Cell(0, 2).Text = "Type";
+			axGrid1.Cell(0, 3).Text = "Length";
+			axGrid1.Cell(0, 4).Text = "Null";
+			axGrid1.Cell(0, 5).Text = "Description";
 
 
 
-			// '//Set column format
-			(axGrid1.Column(1) as FlexCell.Column).CellType = 
+			// Set column format
+			axGrid1.Column(1).CellType = 
 				FlexCell.TypeConstants.cellTextBox;
-            (axGrid1.Column(2) as FlexCell.Column).CellType = 
+            axGrid1.Column(2).CellType = 
 				FlexCell.TypeConstants.cellComboBox;
-            (axGrid1.Column(3) as FlexCell.Column).CellType = 
+            axGrid1.Column(3).CellType = 
 				FlexCell.TypeConstants.cellTextBox;
-            (axGrid1.Column(4) as FlexCell.Column).CellType = 
+            axGrid1.Column(4).CellType = 
 				FlexCell.TypeConstants.cellCheckBox;
-            (axGrid1.Column(5) as FlexCell.Column).CellType = 
+            axGrid1.Column(5).CellType = 
 				FlexCell.TypeConstants.cellTextBox;
 
 
-			(axGrid1.Column(1) as FlexCell.Column).Mask = 
+			axGrid1.Column(1).Mask = 
 				FlexCell.MaskConstants.cellLetter;
-			(axGrid1.Column(2) as FlexCell.Column).Mask = 
+			axGrid1.Column(2).Mask = 
 				FlexCell.MaskConstants.cellNoMask;
-			(axGrid1.Column(3) as FlexCell.Column).Mask =
+			axGrid1.Column(3).Mask =
 				FlexCell.MaskConstants.cellNumeric;
-			(axGrid1.Column(3) as FlexCell.Column).DecimalLength = 0;
+			axGrid1.Column(3).DecimalLength = 0;
 			
 
-			(axGrid1.Column(1) as FlexCell.Column).MaxLength = 16;
-			(axGrid1.Column(2) as FlexCell.Column).MaxLength = 16;
-			(axGrid1.Column(3) as FlexCell.Column).MaxLength = 3;
+			axGrid1.Column(1).MaxLength = 16;
+			axGrid1.Column(2).MaxLength = 16;
+			axGrid1.Column(3).MaxLength = 3;
 			
 
 
-			(axGrid1.Column(0) as FlexCell.Column).Width = 20;
-			(axGrid1.Column(1) as FlexCell.Column).Width = 140;
-			(axGrid1.Column(2) as FlexCell.Column).Width = 120;
-			(axGrid1.Column(3) as FlexCell.Column).Width = 80;
-			(axGrid1.Column(4) as FlexCell.Column).Width = 80;
-			(axGrid1.Column(5) as FlexCell.Column).Width = 170; 
+			axGrid1.Column(0).Width = 20;
+			axGrid1.Column(1).Width = 140;
+			axGrid1.Column(2).Width = 120;
+			axGrid1.Column(3).Width = 80;
+			axGrid1.Column(4).Width = 80;
+			axGrid1.Column(5).Width = 170; 
 
 
-			//'// Fill combobox of column2(type) 
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).Clear();
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("bigint");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("binary");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("bit");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("char");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("datetime");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("decimal");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("float");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("image");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("int");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("money");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("nchar");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("ntext");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("numeric");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("nvarchar");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("real");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("smalldatetime");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("smallint");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("smallmoney");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("sql_variant");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("text");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("timestamp");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("tinyint");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("uniqueidentifier");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("varbinary");
-			(axGrid1.ComboBox(2) as FlexCell.ComboBox).AddItem("varchar");
+			// Fill combobox of column2(type) 
+			axGrid1.ComboBox(2).Clear();
+			axGrid1.ComboBox(2).AddItem("bigint");
+			axGrid1.ComboBox(2).AddItem("binary");
+			axGrid1.ComboBox(2).AddItem("bit");
+			axGrid1.ComboBox(2).AddItem("char");
+			axGrid1.ComboBox(2).AddItem("datetime");
+			axGrid1.ComboBox(2).AddItem("decimal");
+			axGrid1.ComboBox(2).AddItem("float");
+			axGrid1.ComboBox(2).AddItem("image");
+			axGrid1.ComboBox(2).AddItem("int");
+			axGrid1.ComboBox(2).AddItem("money");
+			axGrid1.ComboBox(2).AddItem("nchar");
+			axGrid1.ComboBox(2).AddItem("ntext");
+			axGrid1.ComboBox(2).AddItem("numeric");
+			axGrid1.ComboBox(2).AddItem("nvarchar");
+			axGrid1.ComboBox(2).AddItem("real");
+			axGrid1.ComboBox(2).AddItem("smalldatetime");
+			axGrid1.ComboBox(2).AddItem("smallint");
+			axGrid1.ComboBox(2).AddItem("smallmoney");
+			axGrid1.ComboBox(2).AddItem("sql_variant");
+			axGrid1.ComboBox(2).AddItem("text");
+			axGrid1.ComboBox(2).AddItem("timestamp");
+			axGrid1.ComboBox(2).AddItem("tinyint");
+			axGrid1.ComboBox(2).AddItem("uniqueidentifier");
+			axGrid1.ComboBox(2).AddItem("varbinary");
+			axGrid1.ComboBox(2).AddItem("varchar");
 
 
 			// Keeping only the header row makes the AddItem calls below fill rows 1 to 9. Each
@@ -308,18 +308,18 @@ namespace CSDemo
 			{
 				
 				// Blank names skip the duplicate check, so many empty rows can coexist.
-				if ((axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text.Trim().Length > 0)
+				if (axGrid1.Cell(e.row, 1).Text.Trim().Length > 0)
 				{
-					string tmptext = (axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text.Trim().ToUpper();
+					string tmptext = axGrid1.Cell(e.row, 1).Text.Trim().ToUpper();
 				
 					// Names are compared trimmed and case-insensitively, so "Tel" and " TEL" count
 					// as the same field. Rows above and rows below are scanned separately,
 					// skipping the current row.
 					for (int i = 1; i <= e.row - 1; i++ )
 					{
-						if ((axGrid1.Cell(i, 1) as FlexCell.Cell).Text.Trim().ToUpper() == tmptext)
+						if (axGrid1.Cell(i, 1).Text.Trim().ToUpper() == tmptext)
 						{
-							MessageBox.Show("Field '" + (axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text + "'  exists already.", 
+							MessageBox.Show("Field '" + axGrid1.Cell(e.row, 1).Text + "'  exists already.", 
 								"FlexCell Grid Control C# Demo", 
 							MessageBoxButtons.OK, MessageBoxIcon.Error); 
 							e.cancel = true;
@@ -331,9 +331,9 @@ namespace CSDemo
 
 					for (int i = e.row + 1; i <= axGrid1.Rows - 1 ; i++)
 					{
-						if ((axGrid1.Cell(i, 1) as FlexCell.Cell).Text.Trim().ToUpper() == tmptext)
+						if (axGrid1.Cell(i, 1).Text.Trim().ToUpper() == tmptext)
 						{
-							MessageBox.Show("Field '" + (axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text + "'  exists already.", 
+							MessageBox.Show("Field '" + axGrid1.Cell(e.row, 1).Text + "'  exists already.", 
 								"FlexCell Grid Control C# Demo", 
 								MessageBoxButtons.OK, MessageBoxIcon.Error); 
 							e.cancel = true;
@@ -347,11 +347,11 @@ namespace CSDemo
 				
 				// A new name with no type gets char, length 10 and nullable. The 10 matches
 				// GetDefaultLength("char").
-				if ((axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text.Trim().Length > 0 && (axGrid1.Cell(e.row, 2) as FlexCell.Cell).Text.ToUpper().Length == 0)
+				if (axGrid1.Cell(e.row, 1).Text.Trim().Length > 0 && axGrid1.Cell(e.row, 2).Text.ToUpper().Length == 0)
 				{
-					(axGrid1.Cell(e.row, 2) as FlexCell.Cell).Text = "char";
-					(axGrid1.Cell(e.row, 3) as FlexCell.Cell).Text = "10";
-					(axGrid1.Cell(e.row, 4) as FlexCell.Cell).Text = "1";
+					axGrid1.Cell(e.row, 2).Text = "char";
+					axGrid1.Cell(e.row, 3).Text = "10";
+					axGrid1.Cell(e.row, 4).Text = "1";
 				}
 
 
@@ -361,9 +361,9 @@ namespace CSDemo
 
                 // A row with both name and type empty may be left. Otherwise the type must be one
                 // of the combo items, since FindItem returns -1 when there is no match.
-                if ((axGrid1.Cell(e.row, 1) as FlexCell.Cell).Text.Length > 0 || (axGrid1.Cell(e.row, 2) as FlexCell.Cell).Text.Length > 0)
+                if (axGrid1.Cell(e.row, 1).Text.Length > 0 || axGrid1.Cell(e.row, 2).Text.Length > 0)
 				{
-					if ( (axGrid1.ComboBox(2) as FlexCell.ComboBox).FindItem((axGrid1.Cell(e.row, 2) as FlexCell.Cell).Text.Trim(), 0, false) == -1)
+					if ( axGrid1.ComboBox(2).FindItem(axGrid1.Cell(e.row, 2).Text.Trim(), 0, false) == -1)
 					{
 						MessageBox.Show("Input item must match with an item in the list.", 
 							"FlexCell Grid Control C# Demo", 
@@ -395,12 +395,12 @@ namespace CSDemo
 		{
 			if (e.col == 2)
 			{
-				(axGrid1.Cell(e.row, 3) as FlexCell.Cell).Text = 
-					GetDefaultLength((axGrid1.Cell(e.row, 2) as FlexCell.Cell).Text.ToLower());
+				axGrid1.Cell(e.row, 3).Text = 
+					GetDefaultLength(axGrid1.Cell(e.row, 2).Text.ToLower());
 
-				if ((axGrid1.Cell(e.row, 4) as FlexCell.Cell).Text.Length == 0)
+				if (axGrid1.Cell(e.row, 4).Text.Length == 0)
 				{
-					(axGrid1.Cell(e.row, 4) as FlexCell.Cell).Text = "1";
+					axGrid1.Cell(e.row, 4).Text = "1";
 				}
 
 			}

@@ -144,119 +144,118 @@ namespace CSDemo
 			// Row 1 holds the merged title, so it is taller than the others.
 			axGrid1.set_RowHeight(1, 30);
 
-			(axGrid1.Column(1) as FlexCell.Column).Width = 100;
+			axGrid1.Column(1).Width = 100;
 			for (int i = 2; i <= 7; i++)			
 			{
-				(axGrid1.Column(i) as FlexCell.Column).Width = 70;
+				axGrid1.Column(i).Width = 70;
 			}
 
 			 
 
-			(axGrid1.Cell(1, 1) as FlexCell.Cell).Text = "Telephone Expenditure Statistics";
-			(axGrid1.Cell(2, 1) as FlexCell.Cell).Text = "Month";
-			(axGrid1.Cell(3, 1) as FlexCell.Cell).Text = "Call Fee";
-			(axGrid1.Cell(4, 1) as FlexCell.Cell).Text = "Internet Charge";
-			(axGrid1.Cell(2, 2) as FlexCell.Cell).Text = "Jan";
-			(axGrid1.Cell(2, 3) as FlexCell.Cell).Text = "Feb";
-			(axGrid1.Cell(2, 4) as FlexCell.Cell).Text = "Mar";
-			(axGrid1.Cell(2, 5) as FlexCell.Cell).Text = "Apr";
-			(axGrid1.Cell(2, 6) as FlexCell.Cell).Text = "May";
-			(axGrid1.Cell(2, 7) as FlexCell.Cell).Text = "Jun";
-			(axGrid1.Cell(3, 2) as FlexCell.Cell).Text = "198";
-			(axGrid1.Cell(3, 3) as FlexCell.Cell).Text = "128";
-			(axGrid1.Cell(3, 4) as FlexCell.Cell).Text = "156";
-			(axGrid1.Cell(3, 5) as FlexCell.Cell).Text = "156";
-			(axGrid1.Cell(3, 6) as FlexCell.Cell).Text = "98";
-			(axGrid1.Cell(3, 7) as FlexCell.Cell).Text = "100";
-			(axGrid1.Cell(4, 2) as FlexCell.Cell).Text = "50";
-			(axGrid1.Cell(4, 3) as FlexCell.Cell).Text = "86";
-			(axGrid1.Cell(4, 4) as FlexCell.Cell).Text = "160";
-			(axGrid1.Cell(4, 5) as FlexCell.Cell).Text = "136";
-			(axGrid1.Cell(4, 6) as FlexCell.Cell).Text = "190";
-			(axGrid1.Cell(4, 7) as FlexCell.Cell).Text = "196";
+			axGrid1.Cell(1, 1).Text = "Telephone Expenditure Statistics";
+			axGrid1.Cell(2, 1).Text = "Month";
+			axGrid1.Cell(3, 1).Text = "Call Fee";
+			axGrid1.Cell(4, 1).Text = "Internet Charge";
+			axGrid1.Cell(2, 2).Text = "Jan";
+			axGrid1.Cell(2, 3).Text = "Feb";
+			axGrid1.Cell(2, 4).Text = "Mar";
+			axGrid1.Cell(2, 5).Text = "Apr";
+			axGrid1.Cell(2, 6).Text = "May";
+			axGrid1.Cell(2, 7).Text = "Jun";
+			axGrid1.Cell(3, 2).Text = "198";
+			axGrid1.Cell(3, 3).Text = "128";
+			axGrid1.Cell(3, 4).Text = "156";
+			axGrid1.Cell(3, 5).Text = "156";
+			axGrid1.Cell(3, 6).Text = "98";
+			axGrid1.Cell(3, 7).Text = "100";
+			axGrid1.Cell(4, 2).Text = "50";
+			axGrid1.Cell(4, 3).Text = "86";
+			axGrid1.Cell(4, 4).Text = "160";
+			axGrid1.Cell(4, 5).Text = "136";
+			axGrid1.Cell(4, 6).Text = "190";
+			axGrid1.Cell(4, 7).Text = "196";
 			
 			
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+			axGrid1.Range(6, 1, 15, 7).Merge();
+			axGrid1.Range(6, 1, 15, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+			axGrid1.Range(6, 1, 15, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+			axGrid1.Range(6, 1, 15, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
 				FlexCell.LineStyleConstants.cellThin); 
-			(axGrid1.Range(6, 1, 15, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+			axGrid1.Range(6, 1, 15, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
 				FlexCell.LineStyleConstants.cellThin);
 			
 			// Each chart is anchored at the top-left cell of its merged, bordered block. The data
 			// source is rows 2 to 4, columns 1 to 7. Plotting by row makes Call Fee and Internet
 			// Charge the two series, with the months as categories.
 			axGrid1.AddChart(6, 1);
-			(axGrid1.Chart(6, 1) as FlexCell.Chart).PlotBy = 
+			axGrid1.Chart(6, 1).PlotBy = 
 				FlexCell.PlotTypeConstants.cellRows;
-			(axGrid1.Chart(6, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+			axGrid1.Chart(6, 1).SetDataSource(2, 1, 
 				4, 7);
-			(axGrid1.Chart(6, 1) as FlexCell.Chart).ChartType = 
+			axGrid1.Chart(6, 1).ChartType = 
 				FlexCell.ChartTypeConstants.cellColumnClustered;
-			(axGrid1.Chart(6, 1) as FlexCell.Chart).DisplayDataLabels = true;
-			(axGrid1.Chart(6, 1) as FlexCell.Chart).ScaleFont = false;
+			axGrid1.Chart(6, 1).DisplayDataLabels = true;
+			axGrid1.Chart(6, 1).ScaleFont = false;
 			
 
 			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).Merge();
 			(axGrid1.Range(17, 1, 26, 7)as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+			axGrid1.Range(17, 1, 26, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+			axGrid1.Range(17, 1, 26, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
 				FlexCell.LineStyleConstants.cellThin); 
-			(axGrid1.Range(17, 1, 26, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+			axGrid1.Range(17, 1, 26, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
 				FlexCell.LineStyleConstants.cellThin);
 			
 			axGrid1.AddChart(17, 1);
-			(axGrid1.Chart(17, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+			axGrid1.Chart(17, 1).SetDataSource(2, 1, 
 				4, 7);
-			(axGrid1.Chart(17, 1) as FlexCell.Chart).ChartType = 
+			axGrid1.Chart(17, 1).ChartType = 
 				FlexCell.ChartTypeConstants.cellLine;
-			(axGrid1.Chart(17, 1) as FlexCell.Chart).ScaleFont = false;
+			axGrid1.Chart(17, 1).ScaleFont = false;
 			
 
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+			axGrid1.Range(28, 1, 37, 7).Merge();
+			axGrid1.Range(28, 1, 37, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
+			axGrid1.Range(28, 1, 37, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeRight, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
+			axGrid1.Range(28, 1, 37, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom, 
 				FlexCell.LineStyleConstants.cellThin); 
-			(axGrid1.Range(28, 1, 37, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+			axGrid1.Range(28, 1, 37, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
 				FlexCell.LineStyleConstants.cellThin);
 			
 			axGrid1.AddChart(28, 1);
-			(axGrid1.Chart(28, 1) as FlexCell.Chart).SetDataSource(2, 1, 
+			axGrid1.Chart(28, 1).SetDataSource(2, 1, 
 				4, 7);
-			(axGrid1.Chart(28, 1) as FlexCell.Chart).ChartType = 
+			axGrid1.Chart(28, 1).ChartType = 
 				FlexCell.ChartTypeConstants.cell3DColumnClustered;
-			(axGrid1.Chart(28, 1) as FlexCell.Chart).DisplayDataLabels = true;
-			(axGrid1.Chart(28, 1) as FlexCell.Chart).ScaleFont = false;
+			axGrid1.Chart(28, 1).DisplayDataLabels = true;
+			axGrid1.Chart(28, 1).ScaleFont = false;
 			
 			
 			
-			stdole.Font MyFont = (stdole.Font)(axGrid1.Cell(1, 1) as FlexCell.Cell).Font;
-			MyFont.Size = 11;
+			axGrid1.Cell(1, 1).Font.Size = 11;
 			
-			(axGrid1.Range(1, 1, 1, 7) as FlexCell.Range).Merge();
-			(axGrid1.Range(1, 1, 2, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
-			(axGrid1.Range(3, 1, 4, 1) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
-			(axGrid1.Range(3, 2, 4, 7) as FlexCell.Range).Alignment = FlexCell.AlignmentConstants.cellRightCenter;
-			(axGrid1.Range(2, 1, 2, 7) as FlexCell.Range).BackColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Yellow));
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
+			axGrid1.Range(1, 1, 1, 7).Merge();
+			axGrid1.Range(1, 1, 2, 7).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Range(3, 1, 4, 1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Range(3, 2, 4, 7).Alignment = FlexCell.AlignmentConstants.cellRightCenter;
+			axGrid1.Range(2, 1, 2, 7).BackColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Yellow));
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeLeft, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeRight,
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeRight,
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom,
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeBottom,
 				FlexCell.LineStyleConstants.cellThin); 
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellEdgeTop, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellInsideVertical, 
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellInsideVertical, 
 				FlexCell.LineStyleConstants.cellThin);
-			(axGrid1.Range(1, 1, 4, 7) as FlexCell.Range).set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, 
+			axGrid1.Range(1, 1, 4, 7).set_Borders(FlexCell.EdgeConstants.cellInsideHorizontal, 
 				FlexCell.LineStyleConstants.cellThin);
 			
 			// Values of 150 or more are shown in blue. LeaveCell applies the same threshold when
@@ -267,9 +266,9 @@ namespace CSDemo
 				for (int j = 2; j <= 7; j++)
 				{
 
-					if (Convert.ToInt32((axGrid1.Cell(i, j) as FlexCell.Cell).Text) >= 150)
+					if (Convert.ToInt32(axGrid1.Cell(i, j).Text) >= 150)
 					{
-						(axGrid1.Cell(i, j) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
+						axGrid1.Cell(i, j).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
 					}
 				
 				}
@@ -277,9 +276,9 @@ namespace CSDemo
 			}
 
 			
-			(axGrid1.PageSetup as FlexCell.PageSetup).CenterHorizontally = true;
-			(axGrid1.PageSetup as FlexCell.PageSetup).PrintRows = 37;
-			(axGrid1.PageSetup as FlexCell.PageSetup).PrintColumns = 7;
+			axGrid1.PageSetup.CenterHorizontally = true;
+			axGrid1.PageSetup.PrintRows = 37;
+			axGrid1.PageSetup.PrintColumns = 7;
 			axGrid1.AutoRedraw = true;
 			
 			axGrid1.CtlRefresh();
@@ -318,7 +317,7 @@ namespace CSDemo
 		private void mnuPageSetup_Click(object sender, System.EventArgs e)
 		{
 			frmPageSetup frm = new frmPageSetup();
-			(frm as frmPageSetup).mGrid = axGrid1;
+			frm.mGrid = axGrid1;
 			frm.ShowDialog(); 
 		}
 
@@ -329,13 +328,13 @@ namespace CSDemo
 			if (e.row >= 3 && e.row <= 4 && e.col >= 2 && e.col <= 7 )
 			{
 				int value;
-				if (int.TryParse((axGrid1.Cell(e.row, e.col) as FlexCell.Cell).Text, out value) && value >= 150)
+				if (int.TryParse(axGrid1.Cell(e.row, e.col).Text, out value) && value >= 150)
 				{
-					(axGrid1.Cell(e.row, e.col) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
+					axGrid1.Cell(e.row, e.col).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
 				}
 				else
 				{
-					(axGrid1.Cell(e.row, e.col) as FlexCell.Cell).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Black));
+					axGrid1.Cell(e.row, e.col).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Black));
 				}
 			}
 

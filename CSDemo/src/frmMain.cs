@@ -184,7 +184,7 @@ namespace CSDemo
 			this.Name = "frmMain";
 			this.Text = "FlexCell Grid Control C# Demo";
 			this.WindowState = System.Windows.Forms.FormWindowState.Maximized;
-			this.Load += new System.EventHandler(this.Form1_Load);
+			this.Load += new System.EventHandler(this.frmMain_Load);
 			((System.ComponentModel.ISupportInitialize)(this.axGrid1)).EndInit();
 			this.ResumeLayout(false);
 
@@ -202,7 +202,7 @@ namespace CSDemo
 			Application.Run(new frmMain());
 		}
 
-		private void Form1_Load(object sender, System.EventArgs e)
+		private void frmMain_Load(object sender, System.EventArgs e)
 		{
 			// The grid on this form stays hidden. It is here only so that the About menu item can
 			// call its AboutBox.

@@ -117,9 +117,9 @@ namespace CSDemo
             // Converts the grid's OLE font into a GDI+ font measured in points. Each style flag is
             // ORed in only when set, so a bold italic font gives FontStyle.Bold |
             // FontStyle.Italic.
-            txtHeader.Font = new Font(((stdole.Font)mGrid.PageSetup.HeaderFont).Name, (float)((stdole.Font)mGrid.PageSetup.HeaderFont).Size, ((((stdole.Font)mGrid.PageSetup.HeaderFont).Bold) ? FontStyle.Bold : 0) | ((((stdole.Font)mGrid.PageSetup.HeaderFont).Italic) ? FontStyle.Italic : 0) | ((((stdole.Font)mGrid.PageSetup.HeaderFont).Underline) ? FontStyle.Underline : 0) | ((((stdole.Font)mGrid.PageSetup.HeaderFont).Strikethrough) ? FontStyle.Strikeout : 0), GraphicsUnit.Point);
+            txtHeader.Font = new Font(mGrid.PageSetup.HeaderFont.Name, (float)mGrid.PageSetup.HeaderFont.Size, ((mGrid.PageSetup.HeaderFont.Bold) ? FontStyle.Bold : 0) | ((mGrid.PageSetup.HeaderFont.Italic) ? FontStyle.Italic : 0) | ((mGrid.PageSetup.HeaderFont.Underline) ? FontStyle.Underline : 0) | ((mGrid.PageSetup.HeaderFont.Strikethrough) ? FontStyle.Strikeout : 0), GraphicsUnit.Point);
             txtFooter.Text = mGrid.PageSetup.Footer;
-            txtFooter.Font = new Font(((stdole.Font)mGrid.PageSetup.FooterFont).Name, (float)((stdole.Font)mGrid.PageSetup.FooterFont).Size, ((((stdole.Font)mGrid.PageSetup.FooterFont).Bold) ? FontStyle.Bold : 0) | ((((stdole.Font)mGrid.PageSetup.FooterFont).Italic) ? FontStyle.Italic : 0) | ((((stdole.Font)mGrid.PageSetup.FooterFont).Underline) ? FontStyle.Underline : 0) | ((((stdole.Font)mGrid.PageSetup.FooterFont).Strikethrough) ? FontStyle.Strikeout : 0), GraphicsUnit.Point);
+            txtFooter.Font = new Font(mGrid.PageSetup.FooterFont.Name, (float)mGrid.PageSetup.FooterFont.Size, ((mGrid.PageSetup.FooterFont.Bold) ? FontStyle.Bold : 0) | ((mGrid.PageSetup.FooterFont.Italic) ? FontStyle.Italic : 0) | ((mGrid.PageSetup.FooterFont.Underline) ? FontStyle.Underline : 0) | ((mGrid.PageSetup.FooterFont.Strikethrough) ? FontStyle.Strikeout : 0), GraphicsUnit.Point);
             // The alignment value is used directly as the combo index. This assumes the items are
             // Left, Center and Right at 0, 1 and 2, which the SelectedIndexChanged handlers also
             // assume.
@@ -170,21 +170,21 @@ namespace CSDemo
             // The combo index is cast back to the grid's alignment value, which mirrors the load
             // step.
             mGrid.PageSetup.HeaderAlignment  = (FlexCell.HeaderFooterAlignmentConstants)cboHeaderAlign.SelectedIndex;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Name = txtHeader.Font.Name;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Size = (decimal)txtHeader.Font.Size;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Bold = txtHeader.Font.Bold;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Italic = txtHeader.Font.Italic;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Underline = txtHeader.Font.Underline;
-            ((stdole.Font)mGrid.PageSetup.HeaderFont).Strikethrough = txtHeader.Font.Strikeout;
+            mGrid.PageSetup.HeaderFont.Name = txtHeader.Font.Name;
+            mGrid.PageSetup.HeaderFont.Size = (decimal)txtHeader.Font.Size;
+            mGrid.PageSetup.HeaderFont.Bold = txtHeader.Font.Bold;
+            mGrid.PageSetup.HeaderFont.Italic = txtHeader.Font.Italic;
+            mGrid.PageSetup.HeaderFont.Underline = txtHeader.Font.Underline;
+            mGrid.PageSetup.HeaderFont.Strikethrough = txtHeader.Font.Strikeout;
             
             mGrid.PageSetup.Footer = txtFooter.Text;
             mGrid.PageSetup.FooterAlignment = (FlexCell.HeaderFooterAlignmentConstants)cboFooterAlign.SelectedIndex;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Name = txtFooter.Font.Name;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Size = (decimal)txtFooter.Font.Size;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Bold = txtFooter.Font.Bold;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Italic = txtFooter.Font.Italic;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Underline = txtFooter.Font.Underline;
-            ((stdole.Font)mGrid.PageSetup.FooterFont).Strikethrough = txtFooter.Font.Strikeout;
+            mGrid.PageSetup.FooterFont.Name = txtFooter.Font.Name;
+            mGrid.PageSetup.FooterFont.Size = (decimal)txtFooter.Font.Size;
+            mGrid.PageSetup.FooterFont.Bold = txtFooter.Font.Bold;
+            mGrid.PageSetup.FooterFont.Italic = txtFooter.Font.Italic;
+            mGrid.PageSetup.FooterFont.Underline = txtFooter.Font.Underline;
+            mGrid.PageSetup.FooterFont.Strikethrough = txtFooter.Font.Strikeout;
 
             // Assigning DialogResult closes the modal form. Cancel closes it without writing
             // anything, so the grid keeps its earlier settings.
