@@ -9,7 +9,7 @@ Public Class frmDemo1
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDemo1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With AxGrid1
             .Cols = 7
@@ -75,7 +75,7 @@ Public Class frmDemo1
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmDemo1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Any error from SetBounds is ignored so resizing never raises.
         On Error Resume Next
 

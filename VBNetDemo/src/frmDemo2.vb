@@ -134,7 +134,7 @@ Public Class frmDemo2
 
     Private Sub mnuSetCols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetCols.Click
         Dim answer As String
-        Dim dblAnswer As Long
+        Dim lngAnswer As Long
         ' The current column count is the default answer, so pressing OK unchanged exits below
         ' without resizing.
         answer = InputBox("Please input the number of columns, ranging from 1 to 10,000,000:", , AxGrid1.Cols)
@@ -146,33 +146,33 @@ Public Class frmDemo2
 
         ' Val reads leading digits and stops at the first other character, so "25x" gives 25. Text
         ' with no leading number gives 0, which the range check below rejects.
-        dblAnswer = Val(answer)
+        lngAnswer = Val(answer)
 
         ' Exits when the count is unchanged or outside 1 to 10,000,000, the range named in the
         ' prompt. Or evaluates all three tests, which is harmless here.
-        If dblAnswer = AxGrid1.Cols Or dblAnswer < 1 Or dblAnswer > 10000000 Then
+        If lngAnswer = AxGrid1.Cols Or lngAnswer < 1 Or lngAnswer > 10000000 Then
             Exit Sub
         End If
 
-        AxGrid1.Cols = dblAnswer
+        AxGrid1.Cols = lngAnswer
     End Sub
 
     Private Sub mnuSetRows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetRows.Click
         Dim answer As String
-        Dim dblAnswer As Long
+        Dim lngAnswer As Long
         answer = InputBox("Please input the number of rows, ranging from 1 to 10,000,000:", , AxGrid1.Rows)
         If answer = "" Then
             Exit Sub
         End If
 
         ' Same parsing and limits as in mnuSetCols_Click, applied to rows.
-        dblAnswer = Val(answer)
+        lngAnswer = Val(answer)
 
-        If dblAnswer = AxGrid1.Rows Or dblAnswer < 1 Or dblAnswer > 10000000 Then
+        If lngAnswer = AxGrid1.Rows Or lngAnswer < 1 Or lngAnswer > 10000000 Then
             Exit Sub
         End If
 
-        AxGrid1.Rows = dblAnswer
+        AxGrid1.Rows = lngAnswer
     End Sub
 
     Private Sub mnyDeleteByCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnyDeleteByCol.Click
@@ -196,7 +196,7 @@ Public Class frmDemo2
     End Sub
 
     Private Sub mnuLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLock.Click
-        AxGrid1.Selection.Locked() = True
+        AxGrid1.Selection.Locked = True
     End Sub
 
     Private Sub mnuUnLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnLock.Click
@@ -310,40 +310,39 @@ Public Class frmDemo2
     End Sub
 
     Private Sub mnuSetFontSize_8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_8.Click
-        ' FontSize is set as a Single, hence CSng on each fixed size.
-        AxGrid1.Selection.FontSize = CSng(8)
+        AxGrid1.Selection.FontSize = 8
     End Sub
 
     Private Sub mnuSetFontSize_9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_9.Click
-        AxGrid1.Selection.FontSize = CSng(9)
+        AxGrid1.Selection.FontSize = 9
     End Sub
 
     Private Sub mnuSetFontSize_10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_10.Click
-        AxGrid1.Selection.FontSize = CSng(10)
+        AxGrid1.Selection.FontSize = 10
     End Sub
 
     Private Sub mnuSetFontSize_12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_12.Click
-        AxGrid1.Selection.FontSize = CSng(12)
+        AxGrid1.Selection.FontSize = 12
     End Sub
 
     Private Sub mnuSetFontSize_14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_14.Click
-        AxGrid1.Selection.FontSize = CSng(14)
+        AxGrid1.Selection.FontSize = 14
     End Sub
 
     Private Sub mnuSetFontSize_16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_16.Click
-        AxGrid1.Selection.FontSize = CSng(16)
+        AxGrid1.Selection.FontSize = 16
     End Sub
 
     Private Sub mnuSetFontSize_18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_18.Click
-        AxGrid1.Selection.FontSize = CSng(18)
+        AxGrid1.Selection.FontSize = 18
     End Sub
 
     Private Sub mnuSetFontSize_24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_24.Click
-        AxGrid1.Selection.FontSize = CSng(24)
+        AxGrid1.Selection.FontSize = 24
     End Sub
 
     Private Sub mnuSetFontSize_36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetFontSize_36.Click
-        AxGrid1.Selection.FontSize = CSng(36)
+        AxGrid1.Selection.FontSize = 36
     End Sub
 
     Private Sub mnuSetAlignment_LeftTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetAlignment_LeftTop.Click

@@ -26,9 +26,9 @@ Public Class frmDemo3
 		Me.Close()
 	End Sub
 
-	Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmDemo3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Dim AppPath As String
-		Dim LI As Integer
+		Dim iPosition As Integer
 
 		AxGrid1.AutoRedraw = False
 
@@ -63,10 +63,10 @@ Public Class frmDemo3
 			.set_Borders(4, 1)
 		End With
 
-		' LI points just past the last backslash, e.g. "C:\app\demo.exe" gives 7 and AppPath
-		' "C:\app\". With no backslash LI is 0 and AppPath is empty.
-		LI = Reflection.Assembly.GetExecutingAssembly.Location.LastIndexOf("\") + 1
-		AppPath = Reflection.Assembly.GetExecutingAssembly.Location.Substring(0, LI)
+		' iPosition points just past the last backslash, e.g. "C:\app\demo.exe" gives 7 and AppPath
+		' "C:\app\". With no backslash iPosition is 0 and AppPath is empty.
+		iPosition = Reflection.Assembly.GetExecutingAssembly.Location.LastIndexOf("\") + 1
+		AppPath = Reflection.Assembly.GetExecutingAssembly.Location.Substring(0, iPosition)
 
 		'make fixed rows with buttons
 		AxGrid1.Range(1, 1, AxGrid1.Rows - 1, 1).Alignment = 10
@@ -170,7 +170,7 @@ Public Class frmDemo3
 	End Sub
 
 
-	Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+	Private Sub frmDemo3_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         On Error Resume Next
         AxGrid1.SetBounds(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
 	End Sub
@@ -187,7 +187,7 @@ Public Class frmDemo3
 			' nothing.
 			If .ActiveCell.ImageKey = "Image1" Then
 				.ActiveCell.SetImage("Image2")
-				' The header rows and row ranges here must match the layout built in Form1_Load;
+				' The header rows and row ranges here must match the layout built in frmDemo3_Load;
 				' adding a property row means shifting these numbers.
 				Select Case .ActiveCell.Row
 					Case 1

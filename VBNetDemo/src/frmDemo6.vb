@@ -94,7 +94,7 @@ Public Class frmDemo6
 
         ' The grid takes an OLE colour, so the .NET colour is converted with ToOle and passed as
         ' UInt32.
-        AxGrid1.Range(6, 1, 6, 3).BackColor = CType(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.FromArgb(CType(240, Byte), CType(240, Byte), CType(240, Byte))), UInt32)
+        AxGrid1.Range(6, 1, 6, 3).BackColor = CType(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.FromArgb(240, 240, 240)), UInt32)
 
         AxGrid1.Cell(7, 1).Text = "Grid"
         AxGrid1.Cell(7, 2).SetImage("property")
